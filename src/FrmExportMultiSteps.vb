@@ -208,7 +208,7 @@ Public Class FrmExportMultiSteps
             ElseIf results = MsgBoxResult.No Then
                 ' The timestamp appends 14 digits: a four-digit year, then a two-digit month, day,
                 ' hour, minute and second.
-                TxtGenericFileName.Text = TxtGenericFileName.Text + String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}", Year(Now), Month(Now), Day(Now), Hour(Now), Minute(Now), Second(Now))
+                TxtGenericFileName.Text = TxtGenericFileName.Text + String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
                 Directory.CreateDirectory(MyDoc + "\ExportFiles\" + TxtGenericFileName.Text)
             Else
                 Exit Sub

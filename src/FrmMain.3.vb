@@ -129,7 +129,7 @@ Partial Public Class FrmMain
         Barge.Shape.HdlRef = LCad.BlockAddBlockRef(HdlModelMain, Barge.Shape.HdlBlockDef, Barge.EastingRef, Barge.NorthingRef, 1, Barge.HeadingCad)
         LCad.PropPutStr(Barge.Shape.HdlRef, 3013, "Boats")
 
-        For Each Anchor In Barge.Anchors
+        For Each Anchor As DefAnchor In Barge.Anchors
 
             ' An anchor that is not connected gets a zero-length line at its own position, so
             ' HdlLine is set for every anchor.
@@ -224,7 +224,7 @@ Partial Public Class FrmMain
         ' Barge.Anchors order. MLBList must already be created before this runs.
         MLBList.Clear()
 
-        For Each Anchor In Barge.Anchors
+        For Each Anchor As DefAnchor In Barge.Anchors
 
             ' Indexes 0 to 19 are read, so every anchor must hold at least 20 MLB entries or
             ' this throws. CInt rounds halves to even (12.5 gives 12, 13.5 gives 14) and

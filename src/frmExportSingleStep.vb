@@ -86,7 +86,7 @@ Public Class FrmExportSingleStep
                 ElseIf Retour = MsgBoxResult.No Then
                     ' Choosing No keeps the generic name and adds 14 digits (year, month, day,
                     ' hour, minute, second) just before the extension.
-                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.wpt", Year(Now), Month(Now), Day(Now), Hour(Now), Minute(Now), Second(Now))
+                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.wpt", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
                 Else
                     ' Cancel leaves the whole handler, so none of the later exports run and the
                     ' dialog stays open.
@@ -150,7 +150,7 @@ Public Class FrmExportSingleStep
                 If Retour = MsgBoxResult.Yes Then
                     File.Delete(PathJpg)
                 ElseIf Retour = MsgBoxResult.No Then
-                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.dwg", Year(Now), Month(Now), Day(Now), Hour(Now), Minute(Now), Second(Now))
+                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.dwg", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
                 Else
                     Exit Sub
                 End If
@@ -190,7 +190,7 @@ Public Class FrmExportSingleStep
                 If Retour = MsgBoxResult.Yes Then
                     File.Delete(PathJpg)
                 ElseIf Retour = MsgBoxResult.No Then
-                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.png", Year(Now), Month(Now), Day(Now), Hour(Now), Minute(Now), Second(Now))
+                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.png", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
                 Else
                     Exit Sub
                 End If
