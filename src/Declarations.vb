@@ -333,8 +333,11 @@ Public Module Declarations
         DngVendorCodeHi = &H0
         DngVendorCodeLo = &H0
 
-        ' Demo mode is the starting state; only a licence branch below turns it off.
+        ' Demo mode is the starting state; only a licence branch below turns it off. The step
+        ' menus follow it from here, so the exits below leave them off.
         DemoMode = True
+        FrmMain.OpenStepToolStripMenu.Enabled = Not DemoMode
+        FrmMain.SaveStepToolStripMenu.Enabled = Not DemoMode
 
         rc = sl.SLEnum(DngVendorCodeHi, DngVendorCodeLo, MyDongle.DongleDeviceList, DngNumDevice, 0)
         If rc = -2147483642 Then
@@ -348,7 +351,7 @@ Public Module Declarations
             MyDongle.Detected = False
             MyDongle.Validity = DongleValidity.NotDetected
             ' This exit and the ones after a failed open return before the menus are updated at
-            ' the end, so Open and Save step keep whatever state they already had.
+            ' the end, so Open and Save step stay off as set above.
             Exit Sub
         End If
 

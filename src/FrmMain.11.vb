@@ -76,9 +76,6 @@ Partial Public Class FrmMain
 
         'Barge, anchors and tugs where the registry puts them
         Read_Barge_Anchors_Tugs_In_Registry()
-        Barge.MoveChilds = DefBarge.cstMoveOther.CMove
-        Barge.IsDirty = True
-        Barge.MoveChilds = DefBarge.cstMoveOther.None
         ReadBoatShapes()
         CreateHandles_Anchors_MLB_Tugs_Cursor()
         For Each Item As DefBasicOffset In Barge.Offsets
@@ -541,6 +538,24 @@ Partial Public Class FrmMain
         Return 0
     End Function
 #End Region
+
+    ''' <summary>
+    ''' The offsets, anchors and tugs grids take their lists again from the barge now bound, since a
+    ''' child BindingSource, and a grid bound to it, do not always follow a new data source.
+    ''' </summary>
+    Private Sub BindingSourceMain_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSourceMain.DataSourceChanged
+        If Not TypeOf BindingSourceMain.DataSource Is DefBarge Then Exit Sub
+        Dim Bound As DefBarge = CType(BindingSourceMain.DataSource, DefBarge)
+        Dim Lists As New Dictionary(Of DataGridView, Object) From {{DGOffsets, Bound.Offsets}, {DGAnchors, Bound.Anchors}, {DGTugs, Bound.Tugs}}
+        For Each Grid In Lists.Keys
+            Dim Child As BindingSource = CType(Grid.DataSource, BindingSource)
+            Grid.DataSource = Nothing
+            Child.DataSource = Nothing
+            Child.DataMember = ""
+            Child.DataSource = Lists(Grid)
+            Grid.DataSource = Child
+        Next
+    End Sub
 
 #Region "Tabs"
     Private Sub TabCtrlBoat_Selecting(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlCancelEventArgs) Handles TabCtrlBoat.Selecting

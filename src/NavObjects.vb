@@ -67,6 +67,12 @@ Namespace NavObjects
         Public Property HdlInfoLine As Integer
         Public Property HdlLine As Integer
 
+        ''' <summary>
+        ''' True once the position was given or computed; until then the object has no place to
+        ''' stay at, and the barge places it from its Range and relative bearing.
+        ''' </summary>
+        Protected Placed As Boolean
+
         Protected MustOverride Property PosE As Double
         Protected MustOverride Property PosN As Double
 
@@ -120,7 +126,7 @@ Namespace NavObjects
         ''' by hand, so it keeps its place.
         ''' </summary>
         Friend Sub FollowBarge(ByVal Follow As Boolean)
-            If Follow And Not IsDirty Then CalcPosition(True) Else CalcRangeBearing()
+            If (Follow And Not IsDirty) Or Not Placed Then CalcPosition(True) Else CalcRangeBearing()
             IsDirty = False
         End Sub
     End Class
@@ -134,8 +140,27 @@ Namespace NavObjects
             RangeBearingChanged
         End Enum
 
+        Private _Easting, _Northing As Double
         Public Property Easting As Double
+            Get
+                Return _Easting
+            End Get
+            Set(ByVal value As Double)
+                _Easting = value
+                Placed = True
+            End Set
+        End Property
+
         Public Property Northing As Double
+            Get
+                Return _Northing
+            End Get
+            Set(ByVal value As Double)
+                _Northing = value
+                Placed = True
+            End Set
+        End Property
+
         Public Property BearingCad As Double
         Public Property Dashed As Boolean
         Public Property MLB As New List(Of DefMLB)
@@ -192,8 +217,27 @@ Namespace NavObjects
         End Enum
 
         Public Property Shape As New GraphObjectFromFile
+        Private _EastingRef, _NorthingRef As Double
         Public Property EastingRef As Double
+            Get
+                Return _EastingRef
+            End Get
+            Set(ByVal value As Double)
+                _EastingRef = value
+                Placed = True
+            End Set
+        End Property
+
         Public Property NorthingRef As Double
+            Get
+                Return _NorthingRef
+            End Get
+            Set(ByVal value As Double)
+                _NorthingRef = value
+                Placed = True
+            End Set
+        End Property
+
         Public Property ConnectedObjectName As String = ""
 
         Private _Heading As Double

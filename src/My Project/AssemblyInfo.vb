@@ -7,5 +7,6 @@ Imports System.Runtime.InteropServices
 <Assembly: AssemblyProduct("Pattern Designer")>
 <Assembly: AssemblyCopyright("")>
 <Assembly: ComVisible(False)>
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("PatternDesigner.Tests")>
 <Assembly: AssemblyVersion("1.0.0.0")>
 <Assembly: AssemblyFileVersion("1.0.0.0")>

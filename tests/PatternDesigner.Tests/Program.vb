@@ -1,0 +1,95 @@
+Imports System.Reflection
+Imports Microsoft.Win32
+
+' Runs every test in one thread after another: the tests share the program's forms and modules.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program's main form as the program does (its default instance, shown so that its
+''' Load runs) and answers the message boxes it opens.
+''' </summary>
+Public Module Program
+
+    ''' <summary>
+    ''' Captions of the message boxes answered since the last call of Answer.
+    ''' </summary>
+    Public Captions As New List(Of String)
+
+    Private ReadOnly Property MyForms As Object
+        Get
+            Dim MyProject As Type = GetType(FrmMain).Assembly.GetType("PatternDesigner.My.MyProject")
+            Return MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The main form as the program knows it (My.Forms.FrmMain).
+    ''' </summary>
+    Public ReadOnly Property Main As FrmMain
+        Get
+            Return CType(MyForms.GetType.GetProperty("FrmMain").GetValue(MyForms), FrmMain)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' A new start of the program with no settings stored: the registry key is removed, the
+    ''' modules start again and the main form is shown, its dongle message answered.
+    ''' </summary>
+    Public Function StartProgram(Optional ByVal KeepRegistry As Boolean = False) As FrmMain
+        CloseProgram()
+        If Not KeepRegistry Then Registry.CurrentUser.DeleteSubKeyTree("Software\PatternDesigner", False)
+        Barge = New DefBarge
+        StepList.Clear()
+        UndoSteps.Clear()
+        UndoStepIndice = 0
+        DisplayLines.Clear()
+        TempoDisplayLines.Clear()
+        FileDirty = False
+        StepFileName = ""
+        Answer(DialogResult.OK, Sub() Main.Show())
+        Application.DoEvents()
+        Return Main
+    End Function
+
+    Public Sub CloseProgram()
+        For Each Form In Application.OpenForms.Cast(Of Form).ToList
+            Form.Dispose()
+        Next
+        MyForms.GetType.GetProperty("FrmMain").SetValue(MyForms, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Runs Action, answering each message box it opens with Result; returns their captions.
+    ''' </summary>
+    Public Function Answer(ByVal Result As DialogResult, ByVal Action As Action) As List(Of String)
+        Captions = New List(Of String)
+        Dim Tick As New Timer With {.Interval = 50}
+        AddHandler Tick.Tick, Sub()
+                                  For Each Box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
+                                      Captions.Add(Box.Text)
+                                      Box.DialogResult = Result
+                                      Box.Close()
+                                  Next
+                              End Sub
+        Tick.Start()
+        Try
+            Action()
+        Finally
+            Tick.Stop()
+            Tick.Dispose()
+        End Try
+        Return Captions
+    End Function
+
+    ''' <summary>
+    ''' Calls a private member of an object (a form's event handler, say) by name.
+    ''' </summary>
+    Public Function CallPrivate(ByVal Target As Object, ByVal Name As String, ParamArray Args() As Object) As Object
+        Return Target.GetType.GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Target, Args)
+    End Function
+
+    Public Function GetPrivate(ByVal Target As Object, ByVal Name As String) As Object
+        Return Target.GetType.GetField(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Target)
+    End Function
+
+End Module
