@@ -262,6 +262,7 @@ Partial Public Class FrmMain
         MLBBindingSource.DataSource = MLBList
         ' MLBList is a plain List, which raises no change events, so rows added to it later
         ' only appear after it is bound again.
+        DGMlb.DataSource = Nothing
         DGMlb.DataSource = MLBList
 
         ' The first column is read-only and grey, while the remaining columns stay editable.

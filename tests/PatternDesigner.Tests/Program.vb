@@ -6,7 +6,7 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' Starts the program's main form as the program does (its default instance, shown so that its
-''' Load runs) and answers the message boxes it opens.
+''' Load runs) and answers the message boxes and dialogs it opens.
 ''' </summary>
 Public Module Program
 
@@ -32,12 +32,12 @@ Public Module Program
     End Property
 
     ''' <summary>
-    ''' A new start of the program with no settings stored: the registry key is removed, the
-    ''' modules start again and the main form is shown, its dongle message answered.
+    ''' A new start of the program, with no settings stored unless KeepRegistry: the modules start
+    ''' again and the main form is shown, its dongle message answered.
     ''' </summary>
     Public Function StartProgram(Optional ByVal KeepRegistry As Boolean = False) As FrmMain
         CloseProgram()
-        If Not KeepRegistry Then Registry.CurrentUser.DeleteSubKeyTree("Software\PatternDesigner", False)
+        If Not KeepRegistry Then ClearRegistry()
         Barge = New DefBarge
         StepList.Clear()
         UndoSteps.Clear()
@@ -58,17 +58,32 @@ Public Module Program
         MyForms.GetType.GetProperty("FrmMain").SetValue(MyForms, Nothing)
     End Sub
 
+    Public Sub ClearRegistry()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\PatternDesigner", False)
+    End Sub
+
+    Public Sub SetRegistry(ByVal Key As String, ByVal Name As String, ByVal Value As Object)
+        Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\" & Key, Name, Value)
+    End Sub
+
     ''' <summary>
-    ''' Runs Action, answering each message box it opens with Result; returns their captions.
+    ''' Runs Action, answering each message box it opens with Result, and handing each other modal
+    ''' dialog once to OnDialog; returns the message boxes' captions.
     ''' </summary>
-    Public Function Answer(ByVal Result As DialogResult, ByVal Action As Action) As List(Of String)
+    Public Function Answer(ByVal Result As DialogResult, ByVal Action As Action, Optional ByVal OnDialog As Action(Of Form) = Nothing) As List(Of String)
         Captions = New List(Of String)
+        Dim Seen As New List(Of Form)
         Dim Tick As New Timer With {.Interval = 50}
         AddHandler Tick.Tick, Sub()
-                                  For Each Box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
-                                      Captions.Add(Box.Text)
-                                      Box.DialogResult = Result
-                                      Box.Close()
+                                  For Each Box In Application.OpenForms.Cast(Of Form).ToList
+                                      If Box.GetType.Name = "MessageBoxForm" Then
+                                          Captions.Add(Box.Text)
+                                          Box.DialogResult = Result
+                                          Box.Close()
+                                      ElseIf OnDialog IsNot Nothing AndAlso Box.Modal AndAlso Not Seen.Contains(Box) Then
+                                          Seen.Add(Box)
+                                          OnDialog(Box)
+                                      End If
                                   Next
                               End Sub
         Tick.Start()
@@ -79,6 +94,24 @@ Public Module Program
             Tick.Dispose()
         End Try
         Return Captions
+    End Function
+
+    ''' <summary>
+    ''' Answers a file dialog with OK; the dialog keeps the FileName the test gave it.
+    ''' </summary>
+    Public Sub AcceptFileDialog(ByVal Dialog As Form)
+        Dialog.DialogResult = DialogResult.OK
+    End Sub
+
+    ''' <summary>
+    ''' Edits a grid cell as a user does: its CellValidating handler with the typed text, then,
+    ''' unless refused, its CellValidated handler. Returns the validating event arguments.
+    ''' </summary>
+    Public Function EditCell(ByVal Form As FrmMain, ByVal Grid As DataGridView, ByVal Validating As String, ByVal Col As Integer, ByVal Row As Integer, ByVal Value As String) As DataGridViewCellValidatingEventArgs
+        Dim e As DataGridViewCellValidatingEventArgs = CType(Activator.CreateInstance(GetType(DataGridViewCellValidatingEventArgs), BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, New Object() {Col, Row, Value}, Nothing), DataGridViewCellValidatingEventArgs)
+        Answer(DialogResult.OK, Sub() CallPrivate(Form, Validating, Grid, e))
+        If Not e.Cancel Then CallPrivate(Form, Grid.Name & "_CellValidated", Grid, New DataGridViewCellEventArgs(Col, Row))
+        Return e
     End Function
 
     ''' <summary>

@@ -1,0 +1,177 @@
+Imports System.ComponentModel
+
+''' <summary>
+''' Jobs 2 to 8: the barge boxes, the selection modes, move by range/bearing and the grids.
+''' </summary>
+Public Class BargeTests
+
+    <Fact>
+    Public Sub HeadingBoxTurnsTheBargeAndRefusesBadInput()
+        Dim Form As FrmMain = StartProgram()
+        Form.TxtCRPHdg.Text = "400"
+        Dim Refused As New CancelEventArgs
+        Answer(DialogResult.OK, Sub() CallPrivate(Form, "TxtCRPHdg_Validating", Form.TxtCRPHdg, Refused))
+        Assert.True(Refused.Cancel)
+        Assert.Contains("Invalid heading", Captions)
+
+        Dim A1E As Double = Barge.Anchors(0).Easting
+        Dim Undos As Integer = UndoSteps.Count
+        Form.TxtCRPHdg.Text = "90"
+        CallPrivate(Form, "TxtCRPHdg_Validating", Form.TxtCRPHdg, New CancelEventArgs)
+        CallPrivate(Form, "TxtCRPHdg_Validated", Form.TxtCRPHdg, EventArgs.Empty)
+        ' Barge only: F1 (20, 50) turns to 50 m east and 20 m south; A1 stays, its range changes.
+        Assert.Equal(110050, Barge.Offsets(0).Easting, 3)
+        Assert.Equal(109980, Barge.Offsets(0).Northing, 3)
+        Assert.Equal(A1E, Barge.Anchors(0).Easting, 3)
+        Assert.NotEqual(400, Barge.Anchors(0).Range, 1)
+        Assert.EndsWith("*", Form.Text)
+        Assert.Equal(Undos + 1, UndoSteps.Count)
+    End Sub
+
+    <Fact>
+    Public Sub NorthingBoxKeepsTheDemoRange()
+        Dim Form As FrmMain = StartProgram()
+        Form.TxtCRPNorthing.Text = "130000"
+        Answer(DialogResult.OK, Sub() CallPrivate(Form, "TxtCRPNorthing_Validated", Form.TxtCRPNorthing, EventArgs.Empty))
+        Assert.Contains("Move not allowed in demo mode", Captions)
+        Assert.Equal(110000, Barge.NorthingRef)
+        Form.TxtCRPEasting.Text = "111000"
+        CallPrivate(Form, "TxtCRPEasting_Validated", Form.TxtCRPEasting, EventArgs.Empty)
+        Assert.Equal(111020, Barge.Offsets(0).Easting, 3)
+    End Sub
+
+    <Fact>
+    Public Sub SelectionModesSetColumnsMoveChildsAndTabs()
+        Dim Form As FrmMain = StartProgram()
+        Form.OpSelectAnchor.Checked = True
+        Assert.Same(Form.TabPage1, Form.TabCtrlBoat.SelectedTab)
+        Assert.False(Form.DGAnchors.Columns(4).ReadOnly)
+        Assert.False(Form.TxtCRPHdg.Enabled)
+        Form.OpSelectBargeAnchors.Checked = True
+        Assert.Equal(DefBarge.cstMoveOther.Move_anchor_too, Barge.MoveChilds)
+        Assert.True(Form.DGAnchors.Columns(4).ReadOnly)
+        ' Opening the Anchors tab by hand picks the anchor mode; the tugs mode is off without tugs.
+        Form.TabCtrlBoat.SelectedTab = Form.TabPage0
+        Form.TabCtrlBoat.SelectedTab = Form.TabPage1
+        Assert.True(Form.OpSelectAnchor.Checked)
+        Assert.False(Form.OpSelectTug.Enabled)
+        ' The runline wizard keeps the tabs where it put them.
+        Form.RunlinewizardToolStripMenuItem.PerformClick()
+        Form.TabCtrlBoat.SelectedTab = Form.TabPage0
+        Assert.Same(Form.TabPage1, Form.TabCtrlBoat.SelectedTab)
+        Assert.False(Form.OpSelectBarge.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub MoveByRangeBearingInEachMode()
+        Dim Form As FrmMain = StartProgram()
+        Dim A1E As Double = Barge.Anchors(0).Easting
+        Form.TxtMoveRange.Text = "100"
+        Form.TxtMoveBrg.Text = "90"
+        Answer(DialogResult.Yes, Sub() Form.BtnMove.PerformClick())
+        Assert.Contains("Confirm move", Captions)
+        Assert.Equal(110100, Barge.EastingRef, 3)
+        Assert.Equal(A1E, Barge.Anchors(0).Easting, 3)
+
+        Form.OpSelectBargeAnchors.Checked = True
+        Answer(DialogResult.Yes, Sub() Form.BtnMove.PerformClick())
+        Assert.Empty(Captions)
+        Assert.Equal(110200, Barge.EastingRef, 3)
+        Assert.Equal(A1E + 100, Barge.Anchors(0).Easting, 3)
+
+        ' Out of the demo window: the move is undone.
+        Form.TxtMoveRange.Text = "20000"
+        Answer(DialogResult.Yes, Sub() Form.BtnMove.PerformClick())
+        Assert.Contains("Move not allowed in demo mode", Captions)
+        Assert.Equal(110200, Barge.EastingRef, 3)
+    End Sub
+
+    <Fact>
+    Public Sub AnchorsGridEditsRangeBearingAndPosition()
+        Dim Form As FrmMain = StartProgram()
+        Form.OpSelectAnchor.Checked = True
+        Assert.True(EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 4, 0, "abc").Cancel)
+        Assert.Contains("Invalid range", Captions)
+        Assert.True(EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 5, 0, "200").Cancel)
+        Assert.Contains("Invalid bearing", Captions)
+
+        EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 4, 0, "500")
+        Assert.Equal(110020 + 500 * Math.Sin(Math.PI / 4), Barge.Anchors(0).Easting, 3)
+        EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 5, 0, "90")
+        Assert.Equal(110520, Barge.Anchors(0).Easting, 3)
+        Assert.Equal(110050, Barge.Anchors(0).Northing, 3)
+        EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 3, 0, "110350")
+        Assert.Equal(Math.Sqrt(500 ^ 2 + 300 ^ 2), Barge.Anchors(0).Range, 3)
+        Assert.Equal(3, UndoSteps.Count)
+
+        ' Dashed: the line in the drawing takes the dashed line type.
+        Barge.Anchors(1).Dashed = True
+        CallPrivate(Form, "DGAnchors_CellValueChanged", Form.DGAnchors, New DataGridViewCellEventArgs(6, 1))
+        Assert.Equal("Dashed", Lcad.PropGetStr(Barge.Anchors(1).HdlLine, 3010))
+        Barge.Anchors(2).Connected = False
+        CallPrivate(Form, "DGAnchors_CellValueChanged", Form.DGAnchors, New DataGridViewCellEventArgs(1, 2))
+        Assert.Equal("Hidden", Lcad.PropGetStr(Barge.Anchors(2).HdlLine, 3013))
+    End Sub
+
+    <Fact>
+    Public Sub TugsGridEditsHeadingPositionAndRange()
+        ClearRegistry()
+        SetRegistry("Boats\Towing tugs", "Number", 1)
+        SetRegistry("Boats\Towing tug1", "Range", 100)
+        SetRegistry("Boats\Towing tug1", "Relative Bearing", 180)
+        Dim Form As FrmMain = StartProgram(True)
+        ' Tug1 stands 100 m behind the CRP, its default connection point.
+        Assert.Equal(109900, Barge.Tugs(0).NorthingRef, 3)
+        Form.OpSelectTug.Checked = True
+        Assert.True(EditCell(Form, Form.DGTugs, "DGTugs_CellValidating", 1, 0, "360").Cancel)
+        Assert.Contains("Invalid heading", Captions)
+        EditCell(Form, Form.DGTugs, "DGTugs_CellValidating", 1, 0, "45")
+        Assert.Equal(45, Barge.Tugs(0).Heading)
+        EditCell(Form, Form.DGTugs, "DGTugs_CellValidating", 3, 0, "109800")
+        Assert.Equal(200, Barge.Tugs(0).Range, 3)
+        EditCell(Form, Form.DGTugs, "DGTugs_CellValidating", 7, 0, "90")
+        Assert.Equal(110200, Barge.Tugs(0).EastingRef, 3)
+        Assert.Equal(110000, Barge.Tugs(0).NorthingRef, 3)
+    End Sub
+
+    <Fact>
+    Public Sub OffsetTypedPositionPlacesTheBarge()
+        Dim Form As FrmMain = StartProgram()
+        Form.TxtCRPHdg.Text = "90"
+        CallPrivate(Form, "TxtCRPHdg_Validated", Form.TxtCRPHdg, EventArgs.Empty)
+        ' The grid writes the typed easting of F1 into the offset, then validates the cell.
+        Barge.Offsets(0).Easting = 111000
+        Barge.Offsets(0).Northing = 111000
+        EditCell(Form, Form.DGOffsets, "Offsets_and_Fairleads_CellValidating", 1, 0, "111000")
+        Assert.Equal(111000, Barge.Offsets(0).Easting, 3)
+        Assert.Equal(110950, Barge.EastingRef, 3)
+        Assert.Equal(111020, Barge.NorthingRef, 3)
+    End Sub
+
+    <Fact>
+    Public Sub MlbGridAndItsButtons()
+        Dim Form As FrmMain = StartProgram()
+        Form.BtnAddStep.PerformClick()
+        Form.BtnPreviousStep.PerformClick()
+        Assert.True(EditCell(Form, Form.DGMlb, "DGMlb_CellValidating", 1, 0, "6000").Cancel)
+        Form.DGMlb.CurrentCell = Form.DGMlb.Rows(0).Cells(1)
+        Form.DGMlb.CurrentCell.Value = 100
+        EditCell(Form, Form.DGMlb, "DGMlb_CellValidating", 1, 0, "100")
+        Dim MLB As DefMLB = Barge.Anchors(0).MLB(0)
+        Assert.Equal(100.0F, MLB.Distance)
+        ' The buoy stands 100 m from A1 towards F1, on the MLB layer.
+        Assert.Equal(Barge.Anchors(0).Easting - 100 * Math.Sin(Math.PI / 4), Lcad.PropGetFloat(MLB.Hdl, 3100), 3)
+        Assert.Equal("MLB", Lcad.PropGetStr(MLB.Hdl, 3013))
+        Assert.Equal("100", Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Anchors\Anchor1\MLB1", "Range", Nothing).ToString)
+
+        Form.TabCtrlBoat.SelectedTab = Form.TabPage3
+        Form.BtnApplyMLBToNextSteps.PerformClick()
+        Assert.Equal(100.0F, StepList(1).Anchors(0).MLB(0).Distance)
+        Form.BtnResetAllMLB.PerformClick()
+        Assert.Equal(0.0F, Barge.Anchors(0).MLB(0).Distance)
+        Assert.Equal("Hidden", Lcad.PropGetStr(MLB.Hdl, 3013))
+        Form.BtnApplyMLBtoAllSteps.PerformClick()
+        Assert.Equal(0.0F, StepList(1).Anchors(0).MLB(0).Distance)
+    End Sub
+
+End Class
