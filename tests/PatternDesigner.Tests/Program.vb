@@ -97,11 +97,15 @@ Public Module Program
     End Function
 
     ''' <summary>
-    ''' Answers a file dialog with OK; the dialog keeps the FileName the test gave it.
+    ''' Answers a file dialog as a user does: types the file name and clicks Open or Save.
     ''' </summary>
-    Public Sub AcceptFileDialog(ByVal Dialog As Form)
-        Dialog.DialogResult = DialogResult.OK
-    End Sub
+    Public Function FileDialog(ByVal FileName As String) As Action(Of Form)
+        Return Sub(Dialog)
+                   Dim Box As ComboBox = Dialog.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList)
+                   Box.Text = FileName
+                   Dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+               End Sub
+    End Function
 
     ''' <summary>
     ''' Edits a grid cell as a user does: its CellValidating handler with the typed text, then,
