@@ -242,7 +242,7 @@ Partial Public Class FrmMain
     Private Function ShapeBlock(ByVal Shape As GraphObjectFromFile, ByVal BoatIndex As Byte, ByVal Ghost As Boolean) As Integer
         Dim ShapeName As String = "Boat" & BoatIndex.ToString & If(Ghost, "Ghost", "")
         Dim BlockId As Integer = 0
-        Select Case Path.GetExtension(Shape.LongName).ToLower
+        Select Case LCase(Path.GetExtension(Shape.LongName))
             Case ".shp"
                 BlockId = ReadShapeFile(Shape, HdlDrawMain, BoatIndex, Ghost)
             Case ".dxf", ".dwg"

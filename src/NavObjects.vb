@@ -7,10 +7,10 @@ Namespace NavObjects
     ''' A shape or line read from a file and the drawing handles made from it.
     ''' </summary>
     Public Class GraphObjectFromFile
-        Public Property Name As String = ""
-        Public Property ShortName As String = ""
-        Public Property PathName As String = ""
-        Public Property LongName As String = ""
+        Public Property Name As String
+        Public Property ShortName As String
+        Public Property PathName As String
+        Public Property LongName As String
         Public Property HdlBlockDef As Integer
         Public Property HdlBlockGhostDef As Integer
         Public Property HdlBlockDefTempo As Integer
