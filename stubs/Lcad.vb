@@ -345,10 +345,6 @@ Public Module Lcad
         Return CInt(If(Prop(Hdl, Id), 0))
     End Function
 
-    Public Function PropGetInt(ByVal Hdl As Integer, ByVal Id As Integer) As Integer
-        Return CInt(If(Prop(Hdl, Id), 0))
-    End Function
-
     Public Function PropGetBool(ByVal Hdl As Integer, ByVal Id As Integer) As Boolean
         Return CBool(If(Prop(Hdl, Id), False))
     End Function
@@ -404,12 +400,12 @@ Public Module Lcad
         Return If(Obj(hWnd) Is Nothing, Nothing, Objects(hWnd).Panel)
     End Function
 
-    Public Function ToX(ByVal hWnd As Integer, ByVal Px As Integer) As Double
+    Private Function ToX(ByVal hWnd As Integer, ByVal Px As Integer) As Double
         Dim View As Integer = PropGetHandle(hWnd, 517)
         Return PropGetFloat(View, 1369) + Px * (PropGetFloat(View, 1371) - PropGetFloat(View, 1369)) / Math.Max(Objects(hWnd).Panel.Width, 1)
     End Function
 
-    Public Function ToY(ByVal hWnd As Integer, ByVal Py As Integer) As Double
+    Private Function ToY(ByVal hWnd As Integer, ByVal Py As Integer) As Double
         Dim View As Integer = PropGetHandle(hWnd, 517)
         Return PropGetFloat(View, 1372) - Py * (PropGetFloat(View, 1372) - PropGetFloat(View, 1370)) / Math.Max(Objects(hWnd).Panel.Height, 1)
     End Function
