@@ -628,8 +628,9 @@ Public Class FrmExportMultiSteps
                     ' The bitmap is disposed before File.Delete because a Bitmap built from a file
                     ' keeps that file open until it is disposed. The temporary .bmp shares one
                     ' name for every step and is removed after each conversion.
-                    Dim bmp As Bitmap = New Bitmap(GenericPathName + ".bmp")
-                    bmp.Save(GenericPathName + "_Step" + (StepEdit + 1).ToString + ".png", System.Drawing.Imaging.ImageFormat.Png)
+                    ' GDI+ opens the path as it is written, so it gets this system's separator.
+                    Dim bmp As Bitmap = New Bitmap((GenericPathName + ".bmp").Replace("\"c, Path.DirectorySeparatorChar))
+                    bmp.Save((GenericPathName + "_Step" + (StepEdit + 1).ToString + ".png").Replace("\"c, Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Png)
                     bmp.Dispose()
                     File.Delete(GenericPathName + ".bmp")
                 Else
@@ -744,8 +745,9 @@ Public Class FrmExportMultiSteps
                 Next
             Next
             If Lcad.ViewRasterize(HdlViewMain, GenericPathName + ".bmp", MinE1 - 100, MinN1 - 100, MaxE1 + 100, MaxN1 + 100, ExportMulti.PngSizeGlobal / (MaxE1 - MinE1 + 200)) > 0 Then
-                Dim bmp As Bitmap = New Bitmap(GenericPathName + ".bmp")
-                bmp.Save(GenericPathName + "_Global.png", System.Drawing.Imaging.ImageFormat.Png)
+                ' GDI+ opens the path as it is written, so it gets this system's separator.
+                Dim bmp As Bitmap = New Bitmap((GenericPathName + ".bmp").Replace("\"c, Path.DirectorySeparatorChar))
+                bmp.Save((GenericPathName + "_Global.png").Replace("\"c, Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Png)
                 bmp.Dispose()
                 File.Delete(GenericPathName + ".bmp")
             Else

@@ -14,7 +14,7 @@ Partial Public Class FrmMain
         Me.Text = If(DemoMode, "Pattern Designer - Demo version", "Pattern Designer")
 
         'Folders the program reads and writes in
-        For Each Folder In {"", "\Steps", "\Tables", "\ExportFiles", "\Runlines", "\DisplayLines"}
+        For Each Folder In {"", "\Steps", "\Tables", "\ExportFiles", "\Runlines", "\DisplayLines", "\OffsetsAndFairleads"}
             Directory.CreateDirectory(MyDoc & Folder)
         Next
 

@@ -179,16 +179,16 @@ Public Class FrmOffsets
         reader.Close()
 
         'Exit the form
-        Me.DialogResult = Windows.Forms.DialogResult.OK
-        ' Must be set before Close, or FormClosing cancels the close.
+        ' Must be set before DialogResult and Close, or FormClosing cancels the close.
         CloseWithButton = True
+        Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
         MyBase.Dispose()
     End Sub
 
     Private Sub BtnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
         CloseWithButton = True
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
         MyBase.Dispose()
     End Sub

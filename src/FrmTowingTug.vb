@@ -280,10 +280,15 @@ Public Class FrmTowingTug
                                        .BearingTrue = 0,
                                        .Nom = Path.GetFileNameWithoutExtension(Me.ListBoats.Item(LpTug).shape.name)}
 
-                ihm.Shape.ShortName = Path.GetFileNameWithoutExtension(Me.ListBoats.Item(LpTug).shape.name)
-                ihm.Shape.Name = Path.GetFileName(Me.ListBoats.Item(LpTug).shape.name)
-                ihm.Shape.LongName = Me.ListBoats.Item(LpTug).shape.name
-                ihm.Shape.PathName = Path.GetDirectoryName(Me.ListBoats.Item(LpTug).shape.longname)
+                ' A tug added with no shape file has an empty name, which GetDirectoryName refuses;
+                ' the loop below gives every tug its shape, or the blank one.
+                Try
+                    ihm.Shape.ShortName = Path.GetFileNameWithoutExtension(Me.ListBoats.Item(LpTug).shape.name)
+                    ihm.Shape.Name = Path.GetFileName(Me.ListBoats.Item(LpTug).shape.name)
+                    ihm.Shape.LongName = Me.ListBoats.Item(LpTug).shape.name
+                    ihm.Shape.PathName = Path.GetDirectoryName(Me.ListBoats.Item(LpTug).shape.longname)
+                Catch ex As Exception
+                End Try
 
                 For Each BargeIHM In StepList
                     BargeIHM.Tugs.Add(ihm)
@@ -328,9 +333,9 @@ Public Class FrmTowingTug
         mySer.Serialize(myTw, StepList)
         myTw.Close()
 
-        Me.DialogResult = Windows.Forms.DialogResult.OK
-        ' Set before Close, otherwise FormClosing cancels the close.
+        ' Set before DialogResult and Close, otherwise FormClosing cancels the close.
         CloseWithButton = True
+        Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
         MyBase.Dispose()
 

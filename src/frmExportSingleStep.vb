@@ -209,8 +209,9 @@ Public Class FrmExportSingleStep
             ' written, so the PNG step is skipped.
             If Lcad.ViewRasterize(HdlViewMain, PathName & "\TempBmp.bmp", Xmin, Ymin, Xmax, Ymax, ExportSingle.JpgSize / (Xmax - Xmin)) > 0 Then
 
-                BmpTemp2 = New Bitmap(PathName & "\TempBmp.bmp")
-                BmpTemp2.Save(PathJpg, ImageFormat.Png)
+                ' GDI+ opens the path as it is written, so it gets this system's separator.
+                BmpTemp2 = New Bitmap((PathName & "\TempBmp.bmp").Replace("\"c, Path.DirectorySeparatorChar))
+                BmpTemp2.Save(PathJpg.Replace("\"c, Path.DirectorySeparatorChar), ImageFormat.Png)
                 ' The Bitmap keeps its source file open, so it has to be disposed before the
                 ' temporary BMP can be deleted.
                 BmpTemp2.Dispose()

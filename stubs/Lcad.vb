@@ -466,7 +466,7 @@ Public Module Lcad
             Using G As Graphics = Graphics.FromImage(Bmp)
                 G.Clear(Color.White)
             End Using
-            Bmp.Save(FileName, Imaging.ImageFormat.Bmp)
+            Bmp.Save(FileName.Replace("\"c, Path.DirectorySeparatorChar), Imaging.ImageFormat.Bmp)
         End Using
         Return CInt(W)
     End Function

@@ -1,3 +1,4 @@
+Imports System.IO
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -7,22 +8,72 @@ Imports Microsoft.Win32
 Public Class DialogTests
 
     <Fact>
-    Public Sub OffsetsDialogAddsAnOffsetToEveryStep()
+    Public Sub OffsetsDialogAppliesToEveryStepAndSavesItsFile()
         Dim Form As FrmMain = StartProgram()
         Form.BtnAddStep.PerformClick()
+        Dim FileName As String = (MyDoc & "\OffsetsAndFairleads\" & Guid.NewGuid.ToString("N") & ".txt").Replace("\", "/")
         Answer(DialogResult.OK, Sub() Form.OffsetsToolStripMenuItem.PerformClick(),
-               Sub(Dialog)
-                   CType(Dialog, FrmOffsets).BtnAddOffset.PerformClick()
-                   CType(Dialog, FrmOffsets).BtnOK.PerformClick()
-               End Sub)
-        Assert.Equal("1", Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Offsets", "Number", Nothing).ToString)
+               InDialog(Of FrmOffsets)(Sub(Offsets)
+                                           Offsets.CboNbFairleads.SelectedIndex = 2
+                                           Offsets.BtnAddOffset.PerformClick()
+                                           Offsets.BtnSaveOffsetsFairleads.PerformClick()
+                                           Offsets.BtnOK.PerformClick()
+                                       End Sub, FileName))
+        Dim Lines As String() = File.ReadAllLines(FileName)
+        Assert.Equal({"F5;0;0", "F6;0;0", "CRP;0;0", "Offset1;0;0"}, Lines.Skip(4))
+        Assert.Equal("6", Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Fairleads", "Number", Nothing).ToString)
+        For Each Brg In StepList
+            Assert.Equal(8, Brg.Offsets.Count)
+            Assert.Equal(6, Brg.Anchors.Count)
+        Next
+        Assert.Equal("Offset1", Barge.Offsets(7).Nom)
 
+        File.WriteAllLines(FileName, Lines.Take(7).Concat({"Mooring;5;-3"}))
+        Dim Loaded As String = ""
         Answer(DialogResult.OK, Sub() Form.OffsetsToolStripMenuItem.PerformClick(),
-               Sub(Dialog)
-                   CType(Dialog, FrmOffsets).BtnAddOffset.PerformClick()
-                   CType(Dialog, FrmOffsets).BtnCancel.PerformClick()
-               End Sub)
+               InDialog(Of FrmOffsets)(Sub(Offsets)
+                                           Offsets.BtnLoadOffsetsFairleads.PerformClick()
+                                           Loaded = Offsets.DGOffsets.Item(0, 0).Value.ToString
+                                           Offsets.BtnCancel.PerformClick()
+                                       End Sub, FileName))
+        Assert.Equal("Mooring", Loaded)
+        Assert.Equal("Offset1", Barge.Offsets(7).Nom)
         Assert.Equal("1", Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Offsets", "Number", Nothing).ToString)
+    End Sub
+
+    <Fact>
+    Public Sub TowingTugsDialogNamesTheBargeAndAddsAndDeletesTugsInEveryStep()
+        Dim Form As FrmMain = StartProgram()
+        Form.BtnAddStep.PerformClick()
+        Dim ShapeName As String = "Tug" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim FileName As String = (MyDoc & "\Shapes\" & ShapeName & ".shp").Replace("\", "/")
+        Directory.CreateDirectory(Path.GetDirectoryName(FileName))
+        File.WriteAllLines(FileName, {"# outline", "0,0,-2", "-5,40,1", "0,50,1", "5,40,1", "0,0,1"})
+        Answer(DialogResult.OK, Sub() Form.TowingTugsToolStripMenuItem.PerformClick(),
+               InDialog(Of FrmTowingTug)(Sub(Boats)
+                                             Boats.TxtBargeName.Text = "Pontoon"
+                                             Boats.BtnAddTug.PerformClick()
+                                             Boats.BtnAddTug.PerformClick()
+                                             Boats.TabCtrlBoat.SelectedIndex = 1
+                                             Boats.BtnChooseTugShape.PerformClick()
+                                             Boats.BtnOK.PerformClick()
+                                         End Sub, FileName))
+        Assert.Equal(FileName, Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Boats\Towing tug1", "ShapeFile", Nothing))
+        For Each Brg In StepList
+            Assert.Equal("Pontoon", Brg.Nom)
+            Assert.Equal({ShapeName, "Tug2"}, Brg.Tugs.Select(Function(Tug) Tug.Nom))
+            Assert.Equal(FileName, Brg.Tugs(0).Shape.LongName)
+        Next
+        Assert.True(Form.OpSelectTug.Enabled)
+
+        Answer(DialogResult.OK, Sub() Form.TowingTugsToolStripMenuItem.PerformClick(),
+               InDialog(Of FrmTowingTug)(Sub(Boats)
+                                             Boats.TabCtrlBoat.SelectedIndex = 1
+                                             Boats.BtnDeleteTug.PerformClick()
+                                             Boats.BtnOK.PerformClick()
+                                         End Sub))
+        Assert.All(StepList, Sub(Brg) Assert.Equal("Tug2", Brg.Tugs.Single.Nom))
+        Assert.Equal("1", Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Boats\Towing tugs", "Number", Nothing).ToString)
     End Sub
 
     <Fact>

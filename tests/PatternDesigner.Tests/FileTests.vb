@@ -57,6 +57,8 @@ Public Class FileTests
         DemoMode = False
         Form.ExportSingleStepToolStripMenu.PerformClick()
         Dialog = Application.OpenForms.OfType(Of FrmExportSingleStep).Single
+        Dialog.TxtGenericFileName.Text = ""
+        Assert.Contains("Generic file name missing", Answer(DialogResult.OK, Sub() Dialog.BtnOK.PerformClick()))
         Dim Name As String = Unique("E")
         Dialog.TxtGenericFileName.Text = Name
         Dialog.ChkExportWpt.Checked = True
@@ -68,11 +70,37 @@ Public Class FileTests
         Dim Dwg As String = File.ReadAllText(Doc("\ExportFiles\SingleSteps\" & Name & ".dwg"))
         Assert.Contains("BlockRef; Boats; Boat0; 110000", Dwg)
         Assert.DoesNotContain("; Hidden;", Dwg)
+        Assert.True(File.Exists(Doc("\ExportFiles\SingleSteps\" & Name & ".png")))
+        Assert.False(File.Exists(Doc("\ExportFiles\SingleSteps\TempBmp.bmp")))
+
+        ' The picture exists now: No keeps it and adds the date and time to the new name.
+        Form.ExportSingleStepToolStripMenu.PerformClick()
+        Dialog = Application.OpenForms.OfType(Of FrmExportSingleStep).Single
+        Dialog.TxtGenericFileName.Text = Name
+        Dialog.ChkExportWpt.Checked = False
+        Dialog.ChkExportDWG.Checked = False
+        Assert.Contains("File already exists", Answer(DialogResult.No, Sub() Dialog.BtnOK.PerformClick()))
+        Assert.Equal(2, Directory.GetFiles(Doc("\ExportFiles\SingleSteps"), Name & "*.png").Length)
     End Sub
 
     <Fact>
     Public Sub ExportAllStepsWritesEveryFile()
-        Dim Form As FrmMain = Licensed()
+        Dim Form As FrmMain = StartProgram()
+        Dim Refused As List(Of String) = Answer(DialogResult.OK, Sub() Form.ExportAllStepsToolStripMenu.PerformClick(),
+            InDialog(Of FrmExportMultiSteps)(Sub(Export)
+                                                 Export.TxtGenericFileName.Text = ""
+                                                 Export.BtnOK.PerformClick()
+                                                 Export.TxtGenericFileName.Text = Unique("D")
+                                                 For Each Box In {Export.ChkWptBarge, Export.ChkWptAnchors, Export.ChkWptTugs, Export.ChkTxtAnchors, Export.ChkRlnBarge, Export.ChkRlnTugs, Export.ChkExportDWG, Export.ChkExportDWGAllSteps, Export.ChkExportIMG, Export.ChkExportIMGAllSteps}
+                                                     Box.Checked = False
+                                                 Next
+                                                 Export.BtnOK.PerformClick()
+                                                 Export.ChkWptBarge.Checked = True
+                                                 Export.BtnOK.PerformClick()
+                                             End Sub))
+        Assert.Equal({"Generic file name missing", "No export option selected", "Evaluation version"}, Refused)
+
+        Form = Licensed()
         Form.BtnAddStep.PerformClick()
         Form.TxtMoveRange.Text = "250"
         Form.TxtMoveBrg.Text = "0"
@@ -92,6 +120,8 @@ Public Class FileTests
         Dim Files As String() = Directory.GetFiles(Folder).Select(Function(f) Path.GetFileName(f)).ToArray
         Assert.Contains(Name & "_Step1.dwg", Files)
         Assert.Contains(Name & "_Global.dwg", Files)
+        Assert.Contains(Name & "_Step2.png", Files)
+        Assert.Contains(Name & "_Global.png", Files)
         Dim Rlx As String() = File.ReadAllLines(Folder & Name & "_Barge.rlx")
         Assert.Equal("110000.000; 110000.000; 110000.000; 110250.000; 0.00000000;0.25000000; 0.00000000; 1; 64", Rlx(1))
         ' The barge runline reads back as one runline of one leg.

@@ -108,6 +108,20 @@ Public Module Program
     End Function
 
     ''' <summary>
+    ''' Runs Steps in a dialog of type T once its modal loop runs, so that the file dialogs it opens
+    ''' are answered too, with FileName.
+    ''' </summary>
+    Public Function InDialog(Of T As Form)(ByVal Steps As Action(Of T), Optional ByVal FileName As String = "") As Action(Of Form)
+        Return Sub(Dialog)
+                   If TypeOf Dialog Is T Then
+                       Dialog.BeginInvoke(Sub() Steps(CType(Dialog, T)))
+                   Else
+                       FileDialog(FileName)(Dialog)
+                   End If
+               End Sub
+    End Function
+
+    ''' <summary>
     ''' Edits a grid cell as a user does: its CellValidating handler with the typed text, then,
     ''' unless refused, its CellValidated handler. Returns the validating event arguments.
     ''' </summary>
