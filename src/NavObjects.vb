@@ -73,6 +73,29 @@ Namespace NavObjects
         ''' </summary>
         Protected Placed As Boolean
 
+        Public Enum cstRefreshNeeded
+            NOREFRESH
+            noneed
+            NortheastChanged
+            RangeBearingChanged
+        End Enum
+
+        Private _NeedRefresh As cstRefreshNeeded
+        ''' <summary>
+        ''' Setting the flag does the work at once: NortheastChanged recomputes Range and bearings
+        ''' from Easting/Northing, RangeBearingChanged the position from Range and bearing.
+        ''' </summary>
+        <XmlIgnore()> Public Property NeedRefresh As cstRefreshNeeded
+            Get
+                Return _NeedRefresh
+            End Get
+            Set(ByVal value As cstRefreshNeeded)
+                _NeedRefresh = value
+                If value = cstRefreshNeeded.NortheastChanged Then CalcRangeBearing()
+                If value = cstRefreshNeeded.RangeBearingChanged Then CalcPosition(FromBrgRelative)
+            End Set
+        End Property
+
         Protected MustOverride Property PosE As Double
         Protected MustOverride Property PosN As Double
 
@@ -134,12 +157,6 @@ Namespace NavObjects
     Public Class DefAnchor
         Inherits DefLinkedObject
 
-        Public Enum cstRefreshNeeded
-            noneed
-            NortheastChanged
-            RangeBearingChanged
-        End Enum
-
         Private _Easting, _Northing As Double
         Public Property Easting As Double
             Get
@@ -167,22 +184,6 @@ Namespace NavObjects
         Public Property HdlCircle As Integer
         Public Property HdlFTInfoLine As Integer
 
-        Private _NeedRefresh As cstRefreshNeeded
-        ''' <summary>
-        ''' Setting the flag does the work at once: NortheastChanged recomputes Range and bearings
-        ''' from Easting/Northing, RangeBearingChanged the position from Range and bearing.
-        ''' </summary>
-        <XmlIgnore()> Public Property NeedRefresh As cstRefreshNeeded
-            Get
-                Return _NeedRefresh
-            End Get
-            Set(ByVal value As cstRefreshNeeded)
-                _NeedRefresh = value
-                If value = cstRefreshNeeded.NortheastChanged Then CalcRangeBearing()
-                If value = cstRefreshNeeded.RangeBearingChanged Then CalcPosition(FromBrgRelative)
-            End Set
-        End Property
-
         Protected Overrides Property PosE As Double
             Get
                 Return Easting
@@ -208,13 +209,6 @@ Namespace NavObjects
 
     Public Class DefTug
         Inherits DefLinkedObject
-
-        Public Enum cstRefreshNeeded
-            NOREFRESH
-            noneed
-            NortheastChanged
-            RangeBearingChanged
-        End Enum
 
         Public Property Shape As New GraphObjectFromFile
         Private _EastingRef, _NorthingRef As Double
@@ -257,18 +251,6 @@ Namespace NavObjects
             Get
                 Return ((360 - Heading) Mod 360) * PI / 180
             End Get
-        End Property
-
-        Private _NeedRefresh As cstRefreshNeeded
-        <XmlIgnore()> Public Property NeedRefresh As cstRefreshNeeded
-            Get
-                Return _NeedRefresh
-            End Get
-            Set(ByVal value As cstRefreshNeeded)
-                _NeedRefresh = value
-                If value = cstRefreshNeeded.NortheastChanged Then CalcRangeBearing()
-                If value = cstRefreshNeeded.RangeBearingChanged Then CalcPosition(FromBrgRelative)
-            End Set
         End Property
 
         Protected Overrides Property PosE As Double
