@@ -295,6 +295,11 @@ Partial Public Class FrmMain
         If HdlModelMain = 0 Then Exit Sub
         ' Applies a typed heading or a placed offset before anything is drawn.
         Barge.IsDirty = True
+        ' The boxes and grids show the barge as it now is; a barge that was replaced is bound anew.
+        If BindingSourceMain.DataSource IsNot Barge Then Update_Binding()
+        For Each Box In {TxtCRPHdg, TxtCRPEasting, TxtCRPNorthing}
+            Box.DataBindings(0).ReadValue()
+        Next
         Dim Fixed As Boolean = FixedFont.Used
         Dim E As Double = Barge.EastingRef
         Dim N As Double = Barge.NorthingRef
@@ -516,16 +521,15 @@ Partial Public Class FrmMain
                     .NeedRefresh = DefTug.cstRefreshNeeded.NortheastChanged
                 End With
             Else
-                StoreForUndo(UndoClass.CstAction.Move, "Change barge coordinates")
-                Barge.EastingRef = X
-                Barge.NorthingRef = Y
-                Barge.IsDirty = True
                 If DemoMode AndAlso (X > 120000 Or X < 100000 Or Y > 120000 Or Y < 100000) Then
-                    ApplyUndo()
                     MsgBox("Pattern Designer is in Demo mode." & vbCrLf &
                         "In this mode barge coordinates must be between 100000 and 120000 (for easting and northing)", vbInformation, "Move not allowed in demo mode")
                     Return 0
                 End If
+                StoreForUndo(UndoClass.CstAction.Move, "Change barge coordinates")
+                Barge.EastingRef = X
+                Barge.NorthingRef = Y
+                Barge.IsDirty = True
             End If
             SaveInRegistry()
             Update_Binding()
@@ -567,7 +571,7 @@ Partial Public Class FrmMain
         ' Opening the Anchors or Tugs tab picks that single-object mode; a barge mode stays when
         ' the Barge tab is opened.
         If TabCtrlBoat.SelectedTab Is TabPage1 Then OpSelectAnchor.Checked = True
-        If TabCtrlBoat.SelectedTab Is TabPage2 AndAlso OpSelectTug.Enabled Then OpSelectTug.Checked = True
+        If TabCtrlBoat.SelectedTab Is TabPage2 AndAlso Barge.Tugs.Count > 0 Then OpSelectTug.Checked = True
     End Sub
 #End Region
 

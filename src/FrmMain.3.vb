@@ -263,7 +263,7 @@ Partial Public Class FrmMain
         ' MLBList is a plain List, which raises no change events, so rows added to it later
         ' only appear after it is bound again.
         DGMlb.DataSource = Nothing
-        DGMlb.DataSource = MLBList
+        DGMlb.DataSource = MLBBindingSource
 
         ' The first column is read-only and grey, while the remaining columns stay editable.
         DGMlb.Columns(0).ReadOnly = True

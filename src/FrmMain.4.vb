@@ -65,6 +65,14 @@ Partial Public Class FrmMain
             ' The undo snapshot is taken here, before the grid commits the new value, so it
             ' captures the old coordinates.
             StoreForUndo(UndoClass.CstAction.Move, "Change offset coordinates")
+            ' The offset takes the typed value now: the grid may validate the cell before it
+            ' writes the value.
+            Select Case e.ColumnIndex
+                Case 1
+                    Barge.Offsets(e.RowIndex).Easting = d
+                Case 2
+                    Barge.Offsets(e.RowIndex).Northing = d
+            End Select
         End If
     End Sub
     Private Sub Offsets_and_Fairleads_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGOffsets.DataError
@@ -83,16 +91,18 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Checkbox and combo box cells do not commit until the cell loses focus. Committing on the
     ''' dirty-state change makes CellValueChanged fire at once, so the plan redraws on the click.
-    ''' The undo step is stored before the commit so it holds the previous state.
+    ''' The undo step is stored before the commit so it holds the previous state. A grid that
+    ''' raises no dirty-state change for a check box comes here from the click, its cell's edited
+    ''' value then differing from its value.
     ''' </summary>
-    Private Sub DGTugs_DGAnchors_EndEditMode(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGTugs.CurrentCellDirtyStateChanged, DGAnchors.CurrentCellDirtyStateChanged
+    Private Sub DGTugs_DGAnchors_EndEditMode(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGTugs.CurrentCellDirtyStateChanged, DGAnchors.CurrentCellDirtyStateChanged, DGTugs.CellContentClick, DGAnchors.CellContentClick
         '*************************************************************************************
         'Purpose:     end edit mode when clicked on a combobox in a datagridview
         'Outputs:     n/a
         '**************************************************************************************
 
         'anchors
-        If Me.DGAnchors.IsCurrentCellDirty Then
+        If Me.DGAnchors.IsCurrentCellDirty OrElse (sender Is DGAnchors AndAlso Not Equals(DGAnchors.CurrentCell.Value, DGAnchors.CurrentCell.EditedFormattedValue)) Then
             ' Anchor column 1 is the connected cell, column 6 the dashed cell.
             If Me.DGAnchors.CurrentCell.ColumnIndex = 1 Then
                 StoreForUndo(UndoClass.CstAction.Move, "Anchor connected/disconnected")
@@ -109,7 +119,7 @@ Partial Public Class FrmMain
             Me.DGAnchors.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
         'tugs
-        If Me.DGTugs.IsCurrentCellDirty Then
+        If Me.DGTugs.IsCurrentCellDirty OrElse (sender Is DGTugs AndAlso Not Equals(DGTugs.CurrentCell.Value, DGTugs.CurrentCell.EditedFormattedValue)) Then
             ' Tug column 4 is the connected checkbox.
             If Me.DGTugs.CurrentCell.ColumnIndex = 4 Then
                 StoreForUndo(UndoClass.CstAction.Move, "Tug connected/disconnected")
@@ -464,14 +474,14 @@ Partial Public Class FrmMain
         If e.ColumnIndex = 0 Then Exit Sub
         ' Grid column c maps to MLB(c - 1), while the registry key uses c; e.g. row 0, column 2
         ' writes MLB(1) under Anchor1\MLB2.
-        Barge.Anchors(e.RowIndex).MLB(e.ColumnIndex - 1).Distance = Val(sender.currentcell.value)
+        Barge.Anchors(e.RowIndex).MLB(e.ColumnIndex - 1).Distance = Val(sender.currentcell.EditedFormattedValue)
         'erase distnace if ="0"
-        If Val(sender.currentcell.value) = 0 Then sender.Text = "0"
+        If Val(sender.currentcell.EditedFormattedValue) = 0 Then sender.Text = "0"
         ' Stored under the current user's key so the range can serve the first new point.
         My.Computer.Registry.SetValue _
         ("HKEY_CURRENT_USER\Software\PatternDesigner\Anchors\Anchor" & (e.RowIndex + 1).ToString _
             & "\MLB" & e.ColumnIndex.ToString, _
-            "Range", Val(sender.currentcell.value))
+            "Range", Val(sender.currentcell.EditedFormattedValue))
 
         FileDirty = True
         If DemoMode Then
@@ -481,6 +491,13 @@ Partial Public Class FrmMain
         End If
         DrawGraph()
 
+    End Sub
+    ''' <summary>
+    ''' A grid that reads the typed text before validating the cell refuses a range that is not a
+    ''' number here, with the message of the validation.
+    ''' </summary>
+    Private Sub DGMlb_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DGMlb.DataError
+        MsgBox("You must enter range between 0 and 5000", MsgBoxStyle.Critical, "Invalid range")
     End Sub
     Private Sub DGMlb_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DGMlb.CellValidating
         '****************************************************************

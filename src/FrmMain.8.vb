@@ -347,6 +347,7 @@ Partial Public Class FrmMain
         If Not Reponse = MsgBoxResult.Yes Then Exit Sub
         ' The list is reversed in place but StepInd is kept, so the view shows the mirrored step.
         ' For example, with 5 steps, index 1 now shows what was index 3.
+        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
         StepList.Reverse()
         MoveToStep(StepInd)
         FileDirty = True

@@ -192,6 +192,11 @@ Partial Public Class FrmMain
                 StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
                 ' The step is put back at the index recorded when it was first inserted.
                 StepList.Insert(UndoSteps.Item(UndoStepIndice).StepNumber, UndoSteps.Item(UndoStepIndice).StepConfig)
+                ' Inserting at or before the displayed step moves the display on by one.
+                If StepInd >= UndoSteps.Item(UndoStepIndice).StepNumber Then
+                    StepInd += 1
+                End If
+                MoveToStep(StepInd)
             Case UndoClass.CstAction.DeleteStep
                 StepList.RemoveAt(UndoSteps.Item(UndoStepIndice).StepNumber)
                 ' Removing at or before the displayed step moves the display back by one.

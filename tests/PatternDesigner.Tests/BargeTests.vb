@@ -60,6 +60,10 @@ Public Class BargeTests
         Form.TabCtrlBoat.SelectedTab = Form.TabPage0
         Assert.Same(Form.TabPage1, Form.TabCtrlBoat.SelectedTab)
         Assert.False(Form.OpSelectBarge.Enabled)
+        ' Cancelled, it leaves every button on; without tugs the Tugs tab still picks no tug mode.
+        Form.BtnCancelWizard1.PerformClick()
+        Form.TabCtrlBoat.SelectedTab = Form.TabPage2
+        Assert.False(Form.OpSelectTug.Checked)
     End Sub
 
     <Fact>
@@ -90,26 +94,32 @@ Public Class BargeTests
     Public Sub AnchorsGridEditsRangeBearingAndPosition()
         Dim Form As FrmMain = StartProgram()
         Form.OpSelectAnchor.Checked = True
-        Assert.True(EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 4, 0, "abc").Cancel)
-        Assert.Contains("Invalid range", Captions)
-        Assert.True(EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 5, 0, "200").Cancel)
-        Assert.Contains("Invalid bearing", Captions)
+        Assert.Contains("Invalid range", TypeInCell(Form.DGAnchors, 4, 0, "abc"))
+        Assert.Contains("Invalid bearing", TypeInCell(Form.DGAnchors, 5, 0, "200"))
 
-        EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 4, 0, "500")
+        Dim Undos As Integer = UndoSteps.Count
+        TypeInCell(Form.DGAnchors, 4, 0, "500")
         Assert.Equal(110020 + 500 * Math.Sin(Math.PI / 4), Barge.Anchors(0).Easting, 3)
-        EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 5, 0, "90")
+        TypeInCell(Form.DGAnchors, 5, 0, "90")
         Assert.Equal(110520, Barge.Anchors(0).Easting, 3)
         Assert.Equal(110050, Barge.Anchors(0).Northing, 3)
-        EditCell(Form, Form.DGAnchors, "DGAnchors_CellValidating", 3, 0, "110350")
+        TypeInCell(Form.DGAnchors, 3, 0, "110350")
         Assert.Equal(Math.Sqrt(500 ^ 2 + 300 ^ 2), Barge.Anchors(0).Range, 3)
-        Assert.Equal(3, UndoSteps.Count)
+        Assert.Equal(Undos + 3, UndoSteps.Count)
+    End Sub
 
-        ' Dashed: the line in the drawing takes the dashed line type.
-        Barge.Anchors(1).Dashed = True
-        CallPrivate(Form, "DGAnchors_CellValueChanged", Form.DGAnchors, New DataGridViewCellEventArgs(6, 1))
+    <Fact>
+    Public Sub AnchorCheckBoxesCommitOnTheClick()
+        Dim Form As FrmMain = StartProgram()
+        Form.OpSelectAnchor.Checked = True
+        Dim Undos As Integer = UndoSteps.Count
+        ' Dashed: the line in the drawing takes the dashed line type at once.
+        ClickCell(Form.DGAnchors, 6, 1)
+        Assert.True(Barge.Anchors(1).Dashed)
         Assert.Equal("Dashed", Lcad.PropGetStr(Barge.Anchors(1).HdlLine, 3010))
-        Barge.Anchors(2).Connected = False
-        CallPrivate(Form, "DGAnchors_CellValueChanged", Form.DGAnchors, New DataGridViewCellEventArgs(1, 2))
+        Assert.True(UndoSteps.Count > Undos)
+        ClickCell(Form.DGAnchors, 1, 2)
+        Assert.False(Barge.Anchors(2).Connected)
         Assert.Equal("Hidden", Lcad.PropGetStr(Barge.Anchors(2).HdlLine, 3013))
     End Sub
 
@@ -123,29 +133,36 @@ Public Class BargeTests
         ' Tug1 stands 100 m behind the CRP, its default connection point.
         Assert.Equal(109900, Barge.Tugs(0).NorthingRef, 3)
         Form.OpSelectTug.Checked = True
-        Assert.True(EditCell(Form, Form.DGTugs, "DGTugs_CellValidating", 1, 0, "360").Cancel)
-        Assert.Contains("Invalid heading", Captions)
-        EditCell(Form, Form.DGTugs, "DGTugs_CellValidating", 1, 0, "45")
+        Assert.Contains("Invalid heading", TypeInCell(Form.DGTugs, 1, 0, "360"))
+        TypeInCell(Form.DGTugs, 1, 0, "45")
         Assert.Equal(45, Barge.Tugs(0).Heading)
-        EditCell(Form, Form.DGTugs, "DGTugs_CellValidating", 3, 0, "109800")
+        TypeInCell(Form.DGTugs, 3, 0, "109800")
         Assert.Equal(200, Barge.Tugs(0).Range, 3)
-        EditCell(Form, Form.DGTugs, "DGTugs_CellValidating", 7, 0, "90")
+        TypeInCell(Form.DGTugs, 7, 0, "90")
         Assert.Equal(110200, Barge.Tugs(0).EastingRef, 3)
         Assert.Equal(110000, Barge.Tugs(0).NorthingRef, 3)
+
+        ' Connected: the click stores its undo entry and the tug line goes at once.
+        Dim Undos As Integer = UndoSteps.Count
+        ClickCell(Form.DGTugs, 4, 0)
+        Assert.False(Barge.Tugs(0).Connected)
+        Assert.Equal("Hidden", Lcad.PropGetStr(Barge.Tugs(0).HdlLine, 3013))
+        Assert.True(UndoSteps.Count > Undos)
     End Sub
 
     <Fact>
     Public Sub OffsetTypedPositionPlacesTheBarge()
         Dim Form As FrmMain = StartProgram()
-        Form.TxtCRPHdg.Text = "90"
-        CallPrivate(Form, "TxtCRPHdg_Validated", Form.TxtCRPHdg, EventArgs.Empty)
-        ' The grid writes the typed easting of F1 into the offset, then validates the cell.
-        Barge.Offsets(0).Easting = 111000
-        Barge.Offsets(0).Northing = 111000
-        EditCell(Form, Form.DGOffsets, "Offsets_and_Fairleads_CellValidating", 1, 0, "111000")
-        Assert.Equal(111000, Barge.Offsets(0).Easting, 3)
-        Assert.Equal(110950, Barge.EastingRef, 3)
-        Assert.Equal(111020, Barge.NorthingRef, 3)
+        ' F1 stands 20 m right of and 50 m ahead of the CRP; typing its place moves the CRP.
+        TypeInCell(Form.DGOffsets, 1, 0, "110192.3")
+        Assert.Equal(110172.3, Barge.EastingRef, 3)
+        Assert.Equal(110000, Barge.NorthingRef, 3)
+        TypeInCell(Form.DGOffsets, 2, 0, "110300")
+        Assert.Equal(110172.3, Barge.EastingRef, 3)
+        Assert.Equal(110250, Barge.NorthingRef, 3)
+        Form.BtnAddStep.PerformClick()
+        Assert.Equal(110192.3, Barge.Offsets(0).Easting, 3)
+        Assert.Equal(110300, Barge.Offsets(0).Northing, 3)
     End Sub
 
     <Fact>
@@ -153,18 +170,19 @@ Public Class BargeTests
         Dim Form As FrmMain = StartProgram()
         Form.BtnAddStep.PerformClick()
         Form.BtnPreviousStep.PerformClick()
-        Assert.True(EditCell(Form, Form.DGMlb, "DGMlb_CellValidating", 1, 0, "6000").Cancel)
-        Form.DGMlb.CurrentCell = Form.DGMlb.Rows(0).Cells(1)
-        Form.DGMlb.CurrentCell.Value = 100
-        EditCell(Form, Form.DGMlb, "DGMlb_CellValidating", 1, 0, "100")
+        Form.TabCtrlBoat.SelectedTab = Form.TabPage3
+        Assert.Contains("Invalid range", TypeInCell(Form.DGMlb, 1, 0, "6000"))
+        Assert.Contains("Invalid range", TypeInCell(Form.DGMlb, 1, 0, "abc"))
+        Dim Undos As Integer = UndoSteps.Count
+        TypeInCell(Form.DGMlb, 1, 0, "100")
         Dim MLB As DefMLB = Barge.Anchors(0).MLB(0)
         Assert.Equal(100.0F, MLB.Distance)
+        Assert.Equal(Undos + 1, UndoSteps.Count)
         ' The buoy stands 100 m from A1 towards F1, on the MLB layer.
         Assert.Equal(Barge.Anchors(0).Easting - 100 * Math.Sin(Math.PI / 4), Lcad.PropGetFloat(MLB.Hdl, 3100), 3)
         Assert.Equal("MLB", Lcad.PropGetStr(MLB.Hdl, 3013))
         Assert.Equal("100", Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Anchors\Anchor1\MLB1", "Range", Nothing).ToString)
 
-        Form.TabCtrlBoat.SelectedTab = Form.TabPage3
         Form.BtnApplyMLBToNextSteps.PerformClick()
         Assert.Equal(100.0F, StepList(1).Anchors(0).MLB(0).Distance)
         Form.BtnResetAllMLB.PerformClick()

@@ -141,9 +141,14 @@ Public Class DialogTests
         Answer(DialogResult.Yes, Sub() CallPrivate(Form, "MapView_MouseDblClk", HdlWndMain, 1, 0, 110300.0, 110400.0))
         Assert.Contains("Confirm move", Captions)
         Assert.Equal(110300, Barge.EastingRef, 3)
+        Dim Undos As Integer = UndoSteps.Count
         Answer(DialogResult.Yes, Sub() CallPrivate(Form, "MapView_MouseDblClk", HdlWndMain, 1, 0, 130000.0, 110400.0))
         Assert.Contains("Move not allowed in demo mode", Captions)
         Assert.Equal(110300, Barge.EastingRef, 3)
+        Assert.Equal("110300.00", Form.TxtCRPEasting.Text)
+        ' Nothing was stored, so there is nothing to redo.
+        Assert.Equal(Undos, UndoSteps.Count)
+        Assert.False(Form.RedoToolStripMenuItem.Enabled)
         Form.OpSelectAnchor.Checked = True
         Answer(DialogResult.Yes, Sub() CallPrivate(Form, "MapView_MouseDblClk", HdlWndMain, 1, 0, 110000.0, 110500.0))
         Assert.Equal(110500, Barge.Anchors(0).Northing, 3)

@@ -122,15 +122,30 @@ Public Module Program
     End Function
 
     ''' <summary>
-    ''' Edits a grid cell as a user does: its CellValidating handler with the typed text, then,
-    ''' unless refused, its CellValidated handler. Returns the validating event arguments.
+    ''' Types Text into a grid cell as a user does: makes the cell current, opens it for editing,
+    ''' sets the editing control's text and presses Enter (Escape after a refusal). Returns the
+    ''' message boxes' captions.
     ''' </summary>
-    Public Function EditCell(ByVal Form As FrmMain, ByVal Grid As DataGridView, ByVal Validating As String, ByVal Col As Integer, ByVal Row As Integer, ByVal Value As String) As DataGridViewCellValidatingEventArgs
-        Dim e As DataGridViewCellValidatingEventArgs = CType(Activator.CreateInstance(GetType(DataGridViewCellValidatingEventArgs), BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, New Object() {Col, Row, Value}, Nothing), DataGridViewCellValidatingEventArgs)
-        Answer(DialogResult.OK, Sub() CallPrivate(Form, Validating, Grid, e))
-        If Not e.Cancel Then CallPrivate(Form, Grid.Name & "_CellValidated", Grid, New DataGridViewCellEventArgs(Col, Row))
-        Return e
+    Public Function TypeInCell(ByVal Grid As DataGridView, ByVal Col As Integer, ByVal Row As Integer, ByVal Text As String) As List(Of String)
+        Grid.CurrentCell = Grid.Rows(Row).Cells(Col)
+        Assert.True(Grid.BeginEdit(True))
+        Grid.EditingControl.Text = Text
+        Answer(DialogResult.OK, Sub() CallPrivate(Grid, "ProcessDataGridViewKey", New KeyEventArgs(Keys.Enter)))
+        If Grid.IsCurrentCellInEditMode Then CallPrivate(Grid, "ProcessDataGridViewKey", New KeyEventArgs(Keys.Escape))
+        Return Captions
     End Function
+
+    ''' <summary>
+    ''' Clicks a grid cell with the mouse, as a user ticks a check box.
+    ''' </summary>
+    Public Sub ClickCell(ByVal Grid As DataGridView, ByVal Col As Integer, ByVal Row As Integer)
+        Application.DoEvents()
+        Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Col, Row, False)
+        Dim Mouse As New MouseEventArgs(MouseButtons.Left, 1, Cell.X + Cell.Width \ 2, Cell.Y + Cell.Height \ 2, 0)
+        CallPrivate(Grid, "OnMouseDown", Mouse)
+        CallPrivate(Grid, "OnMouseUp", Mouse)
+        CallPrivate(Grid, "OnMouseClick", Mouse)
+    End Sub
 
     ''' <summary>
     ''' Calls a private member of an object (a form's event handler, say) by name.
