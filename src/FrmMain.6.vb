@@ -26,7 +26,7 @@ Partial Public Class FrmMain
                 Exit Sub
             End If
             'If DOL value is valid
-            If CheckValue(TxtDOL, "Kp", True, -10000, True, 10000) = True Then
+            If CheckValue(TxtDOL, "DOL", True, -10000, True, 10000) = True Then
                 If CheckMoveSpecificKp Then
                     Dim MsgString As String = ""
                     ' No prompt is shown when everything moves together. This covers barge,

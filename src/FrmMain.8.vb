@@ -419,6 +419,7 @@ Partial Public Class FrmMain
                         DeleteRunlineToolStripMenuItem.Enabled = True
                         RunlinewizardToolStripMenuItem.Enabled = True
                         SelectRunlineToolStripMenuItem.Enabled = (Runlines.Count > 1)
+                        SelectRunlineToolStripMenuItem.DropDownItems.Clear()
 
                         If Runlines.Count > 1 Then
                             MsgBox(String.Format("Runline file is loaded. This file contains {0} runlines. First runline {1} has been selected." & Chr(13) & Chr(10) &
@@ -470,6 +471,7 @@ Partial Public Class FrmMain
 
         DeleteRunlineToolStripMenuItem.Enabled = False
         SelectRunlineToolStripMenuItem.Enabled = False
+        SelectRunlineToolStripMenuItem.DropDownItems.Clear()
         RunlinewizardToolStripMenuItem.Enabled = False
         BtnNext2.Enabled = False
         PanelMoveToKp.Visible = False

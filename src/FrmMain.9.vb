@@ -505,6 +505,8 @@ Partial Public Class FrmMain
                 WizardSpacing = -WizardSpacing
             End If
             Curseur.SelectedRunline.InvertLine(True)
+        Else
+            Curseur.SelectedRunline.InvertLine(False)
         End If
         ' The wizard replaces every existing step.
         StepList.Clear()
@@ -557,6 +559,8 @@ Partial Public Class FrmMain
         Runlines.Clear()
         CboRunlines.Items.Clear()
         CboRunlines.Items.Add("No runline selected")
+        SelectRunlineToolStripMenuItem.Enabled = False
+        SelectRunlineToolStripMenuItem.DropDownItems.Clear()
         For Each Opt As RadioButton In ListSelectionMode
             Opt.Enabled = True
         Next

@@ -96,12 +96,15 @@ Namespace PGNavCAD
         Public Property RlnName As String = ""
         Public Property RlnSeg As New List(Of DefRunlineSegment)
 
+        Private Inverted As Boolean
+
         ''' <summary>
-        ''' Reverses the direction of travel; every point keeps its Kp, so Kp then decreases along
-        ''' the line.
+        ''' Sets the direction of travel: towards decreasing Kp when Invert is True, as read from
+        ''' the file when False. Every point keeps its Kp.
         ''' </summary>
         Public Sub InvertLine(ByVal Invert As Boolean)
-            If Not Invert Then Exit Sub
+            If Invert = Inverted Then Exit Sub
+            Inverted = Invert
             RlnSeg.Reverse()
             For Each Seg In RlnSeg
                 Dim Tmp As Double
@@ -132,8 +135,8 @@ Namespace PGNavCAD
         Public Property InterBrg As Double
 
         ''' <summary>
-        ''' Puts EastingRef and NorthingRef at Kp and DOL; a Kp beyond the line is taken on its
-        ''' first or last leg, extended.
+        ''' Puts EastingRef and NorthingRef at Kp and DOL; a Kp beyond the line is taken on the
+        ''' tangent of its first or last leg at its end, extended.
         ''' </summary>
         Public Sub FindXYWithKp()
             If SelectedRunline Is Nothing OrElse SelectedRunline.RlnSeg.Count = 0 Then Exit Sub
@@ -142,8 +145,12 @@ Namespace PGNavCAD
                 Dim First As DefRunlineSegment = SelectedRunline.RlnSeg(0)
                 Seg = If((Kp - First.SKp) * (First.EKp - First.SKp) < 0, First, SelectedRunline.RlnSeg.Last)
             End If
+            Dim T As Double = If(Seg.EKp = Seg.SKp, 0, (Kp - Seg.SKp) / (Seg.EKp - Seg.SKp))
+            Dim Te As Double = Min(1, Max(0, T))
             Dim X, Y, Brg As Double
-            Seg.PointAt(If(Seg.EKp = Seg.SKp, 0, (Kp - Seg.SKp) / (Seg.EKp - Seg.SKp)), X, Y, Brg)
+            Seg.PointAt(Te, X, Y, Brg)
+            X += (T - Te) * Seg.Length * Sin(Brg * PI / 180)
+            Y += (T - Te) * Seg.Length * Cos(Brg * PI / 180)
             EastingRef = X + DOL * Cos(Brg * PI / 180)
             NorthingRef = Y - DOL * Sin(Brg * PI / 180)
             InterBrg = Brg
@@ -151,7 +158,8 @@ Namespace PGNavCAD
 
         ''' <summary>
         ''' Computes Kp, DOL, the distance along the line (DAL, metres) and InterBrg from
-        ''' EastingRef and NorthingRef, on the leg closest to the point, from leg FirstSeg on.
+        ''' EastingRef and NorthingRef, on the leg closest to the point, from leg FirstSeg on; beyond
+        ''' the first or last leg, on the tangent of that leg at its end, extended.
         ''' </summary>
         Public Sub CalcKP_DOL_DAL(ByVal WithBearing As Boolean, ByVal FirstSeg As Integer)
             If SelectedRunline Is Nothing OrElse SelectedRunline.RlnSeg.Count = 0 Then Exit Sub
@@ -163,6 +171,12 @@ Namespace PGNavCAD
                     Dim T As Double = Seg.Project(EastingRef, NorthingRef)
                     Dim X, Y, Brg As Double
                     Seg.PointAt(T, X, Y, Brg)
+                    Dim Beyond As Double = (EastingRef - X) * Sin(Brg * PI / 180) + (NorthingRef - Y) * Cos(Brg * PI / 180)
+                    If (i = 0 And T = 0 And Beyond < 0) Or (i = SelectedRunline.RlnSeg.Count - 1 And T = 1 And Beyond > 0) Then
+                        X += Beyond * Sin(Brg * PI / 180)
+                        Y += Beyond * Cos(Brg * PI / 180)
+                        T += Beyond / Seg.Length
+                    End If
                     Dim Dist As Double = Sqrt((EastingRef - X) ^ 2 + (NorthingRef - Y) ^ 2)
                     If Dist < Best Then
                         Best = Dist

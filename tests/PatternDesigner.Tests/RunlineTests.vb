@@ -34,6 +34,12 @@ Public Class RunlineTests
         Assert.Equal(1, Form.CboRunlines.SelectedIndex)
         Form.DeleteRunlineToolStripMenuItem.PerformClick()
         Assert.False(Form.RunlinewizardToolStripMenuItem.Enabled)
+        Assert.Equal(0, Form.SelectRunlineToolStripMenuItem.DropDownItems.Count)
+        ' Loaded again, the menu lists the two runlines once.
+        Load(Form, RunlineFile())
+        Assert.Equal(2, Form.SelectRunlineToolStripMenuItem.DropDownItems.Count)
+        Form.SelectRunlineToolStripMenuItem.DropDownItems(1).PerformClick()
+        Assert.Equal(1, Form.CboRunlines.SelectedIndex)
 
         Dim Undecoded As String = Path.Combine(Path.GetTempPath, "Zero.rlx")
         File.WriteAllLines(Undecoded, {"""Z""; 64; 0.0000; ""Meter""", "1; 2; 3; 4; 0; 0; 0; 1; 64"})
@@ -54,7 +60,7 @@ Public Class RunlineTests
         Assert.Contains("Kp error", Answer(DialogResult.Yes, Sub() Form.BtnMoveToKp.PerformClick()))
         Form.TxtKp.Text = "0.5"
         Form.TxtDOL.Text = "x"
-        Assert.Contains("Kp error", Answer(DialogResult.Yes, Sub() Form.BtnMoveToKp.PerformClick()))
+        Assert.Contains("DOL error", Answer(DialogResult.Yes, Sub() Form.BtnMoveToKp.PerformClick()))
         Form.TxtDOL.Text = "10"
         Answer(DialogResult.Yes, Sub() Form.BtnMoveToKp.PerformClick())
         ' The CRP stands at Kp 0.5, 10 m right of the line, the barge heading along it.
@@ -95,11 +101,31 @@ Public Class RunlineTests
         Form.TxtWizardStepSpacing.Text = "100"
         Assert.Contains("Demo mode restriction", Answer(DialogResult.OK, Sub() Form.BtnWizardFinish.PerformClick()))
         Assert.Equal(3, StepList.Count)
+        ' The line still runs towards decreasing Kp, from Kp 1 at its beginning.
+        Assert.Equal(111000, StepList(0).NorthingRef, 3)
+        Assert.Equal(180, StepList(0).Heading, 3)
+
+        ' An increasing run heads north again, its DOL on the right, that is east.
+        Form.RunlinewizardToolStripMenuItem.PerformClick()
+        Form.BtnNext1.PerformClick()
+        Form.BtnNext2.PerformClick()
+        Form.OpStartWizardAtSpecificKp.Checked = True
+        Form.OpFinishWizardAtSpecificKp.Checked = True
+        Form.TxtWizardStartKp.Text = "0.2"
+        Form.TxtWizardEndKp.Text = "0.6"
+        Form.TxtWizardStepSpacing.Text = "200"
+        Form.TxtWizardDolValue.Text = "10"
+        Answer(DialogResult.OK, Sub() Form.BtnWizardFinish.PerformClick())
+        Assert.Equal(0, StepList(0).Heading, 3)
+        Assert.Equal(110010, StepList(0).EastingRef, 3)
+        Assert.Equal(110200, StepList(0).NorthingRef, 3)
 
         Form.RunlinewizardToolStripMenuItem.PerformClick()
         Form.BtnCancelWizard1.PerformClick()
         Assert.False(Form.PanelWizard1.Visible)
         Assert.True(Form.OpSelectBarge.Checked)
+        Assert.False(Form.SelectRunlineToolStripMenuItem.Enabled)
+        Assert.Equal(0, Form.SelectRunlineToolStripMenuItem.DropDownItems.Count)
     End Sub
 
     <Fact>
@@ -116,6 +142,18 @@ Public Class RunlineTests
         Cursor.DOL = 0
         Cursor.CalcKP_DOL_DAL(True, 0)
         Assert.Equal(0.5 + 0.125 * Math.PI, Cursor.Kp, 6)
+        Assert.Equal(20, Cursor.DOL, 3)
+
+        ' 100 m past the end of the arc: on its tangent there (heading east), 20 m right of it.
+        Cursor.Kp = 0.6 + 0.25 * Math.PI
+        Cursor.FindXYWithKp()
+        Assert.Equal(110600, Cursor.EastingRef, 3)
+        Assert.Equal(110980, Cursor.NorthingRef, 3)
+        Assert.Equal(90, Cursor.InterBrg, 3)
+        Cursor.Kp = 0
+        Cursor.DOL = 0
+        Cursor.CalcKP_DOL_DAL(True, 0)
+        Assert.Equal(0.6 + 0.25 * Math.PI, Cursor.Kp, 6)
         Assert.Equal(20, Cursor.DOL, 3)
 
         ' Straight leg, point left of the line; then the line inverted keeps the Kp.
