@@ -69,6 +69,21 @@ Public Class RunlineTests
         Assert.Equal(0, Barge.Heading, 3)
     End Sub
 
+    ''' <summary>
+    ''' The wizard's last two pages: steps every 200 m from StartKp to EndKp at DOL, on the CRP.
+    ''' </summary>
+    Private Shared Sub FinishWizard(ByVal Form As FrmMain, ByVal StartKp As String, ByVal EndKp As String, ByVal DOL As String)
+        Form.BtnNext2.PerformClick()
+        Form.OpStartWizardAtSpecificKp.Checked = True
+        Form.OpFinishWizardAtSpecificKp.Checked = True
+        Form.TxtWizardStartKp.Text = StartKp
+        Form.TxtWizardEndKp.Text = EndKp
+        Form.TxtWizardStepSpacing.Text = "200"
+        Form.TxtWizardDolValue.Text = DOL
+        Form.CboWizardSelectedOffset.SelectedIndex = 4
+        Answer(DialogResult.OK, Sub() Form.BtnWizardFinish.PerformClick())
+    End Sub
+
     <Fact>
     Public Sub WizardMakesStepsAlongTheLine()
         Dim Form As FrmMain = StartProgram()
@@ -76,15 +91,7 @@ Public Class RunlineTests
         Form.RunlinewizardToolStripMenuItem.PerformClick()
         Form.BtnNext1.PerformClick()
         Load(Form, RunlineFile())
-        Form.BtnNext2.PerformClick()
-        Form.OpStartWizardAtSpecificKp.Checked = True
-        Form.OpFinishWizardAtSpecificKp.Checked = True
-        Form.TxtWizardStartKp.Text = "0.6"
-        Form.TxtWizardEndKp.Text = "0.2"
-        Form.TxtWizardStepSpacing.Text = "200"
-        Form.TxtWizardDolValue.Text = "0"
-        Form.CboWizardSelectedOffset.SelectedIndex = 4
-        Answer(DialogResult.OK, Sub() Form.BtnWizardFinish.PerformClick())
+        FinishWizard(Form, "0.6", "0.2", "0")
         ' Decreasing Kp: the line is inverted, so the barge heads south; Kp 0.6, 0.4, 0.2.
         Assert.Equal(3, StepList.Count)
         Assert.Equal(110600, StepList(0).NorthingRef, 3)
@@ -108,14 +115,7 @@ Public Class RunlineTests
         ' An increasing run heads north again, its DOL on the right, that is east.
         Form.RunlinewizardToolStripMenuItem.PerformClick()
         Form.BtnNext1.PerformClick()
-        Form.BtnNext2.PerformClick()
-        Form.OpStartWizardAtSpecificKp.Checked = True
-        Form.OpFinishWizardAtSpecificKp.Checked = True
-        Form.TxtWizardStartKp.Text = "0.2"
-        Form.TxtWizardEndKp.Text = "0.6"
-        Form.TxtWizardStepSpacing.Text = "200"
-        Form.TxtWizardDolValue.Text = "10"
-        Answer(DialogResult.OK, Sub() Form.BtnWizardFinish.PerformClick())
+        FinishWizard(Form, "0.2", "0.6", "10")
         Assert.Equal(0, StepList(0).Heading, 3)
         Assert.Equal(110010, StepList(0).EastingRef, 3)
         Assert.Equal(110200, StepList(0).NorthingRef, 3)
