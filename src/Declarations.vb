@@ -338,6 +338,8 @@ Public Module Declarations
         DemoMode = True
         FrmMain.OpenStepToolStripMenu.Enabled = Not DemoMode
         FrmMain.SaveStepToolStripMenu.Enabled = Not DemoMode
+        FrmMain.TSBtnOpen.Enabled = Not DemoMode
+        FrmMain.TSBtnSave.Enabled = Not DemoMode
 
         rc = sl.SLEnum(DngVendorCodeHi, DngVendorCodeLo, MyDongle.DongleDeviceList, DngNumDevice, 0)
         If rc = -2147483642 Then
@@ -494,6 +496,8 @@ Public Module Declarations
         ' LimitationString.
         FrmMain.OpenStepToolStripMenu.Enabled = Not DemoMode
         FrmMain.SaveStepToolStripMenu.Enabled = Not DemoMode
+        FrmMain.TSBtnOpen.Enabled = Not DemoMode
+        FrmMain.TSBtnSave.Enabled = Not DemoMode
 
     End Sub
 #End Region

@@ -11,19 +11,19 @@ Public Class FrmLinesOptions
     Private Sub FrmColors_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If AnchorLineWidth = 0 Then
             OpAnchor1.Checked = True
-        ElseIf AnchorLineWidth = CstLineWidth.CstLarge Then
+        ElseIf AnchorLineWidth = CstLineWidth.CstMedium Then
             OpAnchor2.Checked = True
         Else : OpAnchor3.Checked = True
         End If
         If TugLineWidth = 0 Then
             OpTug1.Checked = True
-        ElseIf TugLineWidth = CstLineWidth.CstLarge Then
+        ElseIf TugLineWidth = CstLineWidth.CstMedium Then
             OpTug2.Checked = True
         Else : OpTug3.Checked = True
         End If
         If RunlinesWidth = 0 Then
             OpRln1.Checked = True
-        ElseIf RunlinesWidth = CstLineWidth.CstLarge Then
+        ElseIf RunlinesWidth = CstLineWidth.CstMedium Then
             OpRln2.Checked = True
         Else : OpRln3.Checked = True
         End If

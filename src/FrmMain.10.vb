@@ -337,9 +337,8 @@ Partial Public Class FrmMain
             Dim Reader As System.IO.TextReader
             Dim XmlDoc = New XmlSerializer(GetType(List(Of DefBarge)))
             Reader = New StreamReader(FileName)
-            ' The list is cleared only once the file has opened. If Deserialize then throws, the
-            ' step list stays empty and the layers cleared above stay empty.
-            StepList.Clear()
+            ' The list is replaced only once the file has been read. If Deserialize throws, the
+            ' step list stays as it was and is drawn again.
             StepList = CType(XmlDoc.Deserialize(Reader), List(Of DefBarge))
             Reader.Close()
         Catch E As Exception

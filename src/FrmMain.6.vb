@@ -394,6 +394,7 @@ Partial Public Class FrmMain
             Lcad.WndZoomRect(HdlWndMain, Barge.EastingRef - 1000, Barge.NorthingRef - 1000, Barge.EastingRef + 1000, Barge.NorthingRef + 1000)
 
             StepFileName = OpenStepsDial.FileName
+            FileDirty = False
             If DemoMode Then
                 Me.Text = "Pattern Designer - Demo version - " & StepFileName
             Else

@@ -253,12 +253,12 @@ Public Class FrmTowingTug
             Try
                 Barge1.Shape.ShortName = Path.GetFileNameWithoutExtension(ListBoats.Item(0).shape.name)
                 Barge1.Shape.Name = Path.GetFileName(ListBoats.Item(0).shape.name)
-                Barge1.Shape.LongName = ListBoats.Item(0).shape.name
+                Barge1.Shape.LongName = ListBoats.Item(0).shape.longname
                 Barge1.Shape.PathName = Path.GetDirectoryName(ListBoats.Item(0).shape.longname)
             Catch ex As Exception
                 Barge1.Shape.ShortName = ""
                 Barge1.Shape.Name = ""
-                Barge1.Shape.LongName = ListBoats.Item(0).shape.name
+                Barge1.Shape.LongName = ListBoats.Item(0).shape.longname
                 Barge1.Shape.PathName = ""
             End Try
 

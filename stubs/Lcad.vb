@@ -248,6 +248,8 @@ Public Module Lcad
     End Function
 
     Public Function BlockAddBlockRef(ByVal hBlock As Integer, ByVal hBlockDef As Integer, ByVal X As Double, ByVal Y As Double, ByVal Scale As Double, ByVal Angle As Double) As Integer
+        ' A reference to a block that does not exist is not made.
+        If Obj(hBlockDef) Is Nothing OrElse Obj(hBlockDef).Kind <> "Block" Then Return 0
         Dim Hdl As Integer = AddEntity(hBlock, "BlockRef", X, Y, 0, 0, 0, Angle, 0, Scale)
         If Hdl <> 0 Then Objects(Hdl).Props(3110) = hBlockDef
         Return Hdl

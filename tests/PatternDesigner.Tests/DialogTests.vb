@@ -70,15 +70,24 @@ Public Class DialogTests
                InDialog(Of FrmTowingTug)(Sub(Boats)
                                              Boats.TabCtrlBoat.SelectedIndex = 1
                                              Boats.BtnDeleteTug.PerformClick()
+                                             Boats.TabCtrlBoat.SelectedIndex = 0
+                                             Boats.BtnChooseBargeShape.PerformClick()
                                              Boats.BtnOK.PerformClick()
-                                         End Sub))
+                                         End Sub, FileName))
         Assert.All(StepList, Sub(Brg) Assert.Equal("Tug2", Brg.Tugs.Single.Nom))
         Assert.Equal("1", Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Boats\Towing tugs", "Number", Nothing).ToString)
+        ' The chosen file is the barge's shape in every step, and still is at the next start.
+        Assert.All(StepList, Sub(Brg) Assert.Equal(FileName, Brg.Shape.LongName))
+        StartProgram(True)
+        Assert.Equal(FileName, Barge.Shape.LongName)
+        Assert.DoesNotContain(FileName, MissingShape)
     End Sub
 
     <Fact>
     Public Sub DisplayOptionsAreSavedAndApplied()
-        Dim Form As FrmMain = StartProgram()
+        ClearRegistry()
+        SetRegistry("Options", "Tug line width", CInt(CstLineWidth.CstMedium))
+        Dim Form As FrmMain = StartProgram(True)
         Answer(DialogResult.OK, Sub() Form.DisplayOptionsMenu.PerformClick(),
                Sub(Dialog)
                    Dim Options As FrmLinesOptions = CType(Dialog, FrmLinesOptions)
@@ -87,6 +96,8 @@ Public Class DialogTests
                End Sub)
         Assert.Equal(15.0F, MLBSize)
         Assert.Equal(15, Lcad.PropGetFloat(Barge.Anchors(0).MLB(0).Hdl, 3535))
+        ' The width buttons untouched, the widths stay.
+        Assert.Equal(CstLineWidth.CstMedium, TugLineWidth)
         StartProgram(True)
         Assert.Equal(15.0F, MLBSize)
     End Sub
@@ -128,6 +139,12 @@ Public Class DialogTests
         Assert.Equal("Displayline", Lcad.PropGetStr(DisplayLines(0).HdlRef, 3013))
         Form.MnuDisplayLines.DropDownItems(2).PerformClick()
         Assert.Empty(DisplayLines)
+        StartProgram(True)
+        Assert.Empty(DisplayLines)
+
+        ' A line whose file is gone is not restored.
+        Answer(DialogResult.OK, Sub() Main.MnuAddDisplay.PerformClick(), FileDialog(Line))
+        IO.File.Delete(Line)
         StartProgram(True)
         Assert.Empty(DisplayLines)
     End Sub

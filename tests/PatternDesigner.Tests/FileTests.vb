@@ -44,6 +44,20 @@ Public Class FileTests
         Assert.Equal(50.0F, StepList(1).Anchors(0).MLB(2).Distance)
         Assert.Equal(Barge.HdlCoordE, StepList(1).HdlCoordE)
         Assert.Equal(Barge.Anchors(0).MLB(2).Hdl, StepList(1).Anchors(0).MLB(2).Hdl)
+
+        ' A file that is not a step file leaves the steps as they were, drawn again.
+        Dim NotSteps As String = Doc("\Steps\" & Unique("N") & ".stp")
+        File.WriteAllText(NotSteps, "not steps")
+        Assert.Contains("Unable to open step definition file", Answer(DialogResult.OK, Sub() Form.OpenStepToolStripMenu.PerformClick(), FileDialog(NotSteps)))
+        Assert.Equal(2, StepList.Count)
+        Assert.Equal(110100, StepList(1).EastingRef, 3)
+        Assert.Equal(Barge.EastingRef, Lcad.PropGetFloat(Barge.Shape.HdlRef, 3100), 3)
+
+        ' Opened and not changed, nothing is left to save on exit.
+        Form.BtnNextStep.PerformClick()
+        Answer(DialogResult.Yes, Sub() Form.BtnMove.PerformClick())
+        Answer(DialogResult.No, Sub() Form.OpenStepToolStripMenu.PerformClick(), FileDialog(FileName))
+        Assert.DoesNotContain("Steps definition not saved", Answer(DialogResult.No, Sub() Form.ExitToolStripMenu.PerformClick()))
     End Sub
 
     <Fact>

@@ -8,6 +8,8 @@ Public Class StartTests
         Assert.Equal("Pattern Designer - Demo version", Form.Text)
         Assert.False(Form.OpenStepToolStripMenu.Enabled)
         Assert.False(Form.SaveStepToolStripMenu.Enabled)
+        Assert.False(Form.TSBtnOpen.Enabled)
+        Assert.False(Form.TSBtnSave.Enabled)
         Assert.Equal(4, Form.DGAnchors.Rows.Count)
         Assert.Equal("F1", Form.DGOffsets.Rows(0).Cells(0).Value)
         Assert.Equal(110020.0, CDbl(Form.DGOffsets.Rows(0).Cells(1).Value), 3)
