@@ -86,6 +86,9 @@ Partial Public Class FrmMain
         StepList.Clear()
         StepList.Add(CopyBarge(Barge))
         StepInd = 0
+        ' The MLB grid binds again when its window is made, which drops the column settings that
+        ' Update_Binding gives; its window is made first.
+        Dim MLBGridWindow As IntPtr = DGMlb.Handle
         Update_Binding()
         GrpTowing.Text = String.Format("Towing steps definition - Step {0} of {1}", StepInd + 1, StepList.Count)
 
@@ -299,6 +302,9 @@ Partial Public Class FrmMain
         If BindingSourceMain.DataSource IsNot Barge Then Update_Binding()
         For Each Box In {TxtCRPHdg, TxtCRPEasting, TxtCRPNorthing}
             Box.DataBindings(0).ReadValue()
+        Next
+        For Each Grid In {DGOffsets, DGAnchors, DGTugs}
+            Grid.Invalidate()
         Next
         Dim Fixed As Boolean = FixedFont.Used
         Dim E As Double = Barge.EastingRef

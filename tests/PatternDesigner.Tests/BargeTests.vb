@@ -168,9 +168,13 @@ Public Class BargeTests
     <Fact>
     Public Sub MlbGridAndItsButtons()
         Dim Form As FrmMain = StartProgram()
+        Form.TabCtrlBoat.SelectedTab = Form.TabPage3
+        Application.DoEvents()
+        ' Shown, the anchor names stay read-only and the buoys editable.
+        Assert.True(Form.DGMlb.Columns(0).ReadOnly)
+        Assert.False(Form.DGMlb.Columns(1).ReadOnly)
         Form.BtnAddStep.PerformClick()
         Form.BtnPreviousStep.PerformClick()
-        Form.TabCtrlBoat.SelectedTab = Form.TabPage3
         Assert.Contains("Invalid range", TypeInCell(Form.DGMlb, 1, 0, "6000"))
         Assert.Contains("Invalid range", TypeInCell(Form.DGMlb, 1, 0, "abc"))
         Dim Undos As Integer = UndoSteps.Count
