@@ -538,7 +538,6 @@ Partial Public Class FrmMain
                 Barge.IsDirty = True
             End If
             SaveInRegistry()
-            Update_Binding()
             DrawGraph()
             FileDirty = True
             Me.Text = If(DemoMode, "Pattern Designer - Demo version - ", "Pattern Designer - ") & StepFileName & "*"
