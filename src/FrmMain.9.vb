@@ -564,6 +564,10 @@ Partial Public Class FrmMain
         For Each Opt As RadioButton In ListSelectionMode
             Opt.Enabled = True
         Next
+        'Option radio buttons depend on nb of tugs, as in MoveToStep
+        OpSelectTug.Enabled = (NbTowingTugs > 0)
+        OpSelectBargeTugs.Enabled = (NbTowingTugs > 0)
+        OpSelectBargeAnchorsTugs.Enabled = (NbTowingTugs > 0)
         OpSelectBarge.Checked = True
     End Sub
 

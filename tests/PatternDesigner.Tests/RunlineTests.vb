@@ -119,11 +119,23 @@ Public Class RunlineTests
         Assert.Equal(0, StepList(0).Heading, 3)
         Assert.Equal(110010, StepList(0).EastingRef, 3)
         Assert.Equal(110200, StepList(0).NorthingRef, 3)
+    End Sub
 
+    <Fact>
+    Public Sub WizardCancelLeavesTheTugModesToTheTugs()
+        Dim Form As FrmMain = StartProgram()
+        Load(Form, RunlineFile())
         Form.RunlinewizardToolStripMenuItem.PerformClick()
+        ' The wizard's page lies over the map view, in front of it.
+        Assert.Same(Form.PanelWizard1, Form.GetChildAtPoint(Form.PanelWizard1.Location + New Drawing.Size(5, 5)))
         Form.BtnCancelWizard1.PerformClick()
         Assert.False(Form.PanelWizard1.Visible)
         Assert.True(Form.OpSelectBarge.Checked)
+        Assert.True(Form.OpSelectAnchor.Enabled)
+        ' With no towing tugs the three tug modes stay off, as MoveToStep leaves them.
+        Assert.False(Form.OpSelectTug.Enabled)
+        Assert.False(Form.OpSelectBargeTugs.Enabled)
+        Assert.False(Form.OpSelectBargeAnchorsTugs.Enabled)
         Assert.False(Form.SelectRunlineToolStripMenuItem.Enabled)
         Assert.Equal(0, Form.SelectRunlineToolStripMenuItem.DropDownItems.Count)
     End Sub
