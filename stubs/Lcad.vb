@@ -372,7 +372,6 @@ Public Module Lcad
         Dim Parent As Control = Control.FromHandle(hParent)
         If Parent IsNot Nothing Then
             Parent.Controls.Add(Pnl)
-            Pnl.BringToFront()
         End If
         AddHandler Pnl.MouseMove, Sub(s, e) If Enabled AndAlso ProcMouseMove IsNot Nothing Then ProcMouseMove(Hdl, e.Button, 0, ToX(Hdl, e.X), ToY(Hdl, e.Y))
         AddHandler Pnl.MouseDown, Sub(s, e)
