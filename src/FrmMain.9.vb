@@ -496,6 +496,10 @@ Partial Public Class FrmMain
         For Each Opt As RadioButton In ListSelectionMode
             Opt.Enabled = True
         Next
+        'Option radio buttons depend on nb of tugs
+        OpSelectTug.Enabled = (NbTowingTugs > 0)
+        OpSelectBargeTugs.Enabled = (NbTowingTugs > 0)
+        OpSelectBargeAnchorsTugs.Enabled = (NbTowingTugs > 0)
         OpSelectBargeAnchorsTugs.Checked = True
         Dim KpWork As Single
         ' For a decreasing Kp range the step is made negative so the For loop counts down, and the
@@ -564,7 +568,7 @@ Partial Public Class FrmMain
         For Each Opt As RadioButton In ListSelectionMode
             Opt.Enabled = True
         Next
-        'Option radio buttons depend on nb of tugs, as in MoveToStep
+        'Option radio buttons depend on nb of tugs
         OpSelectTug.Enabled = (NbTowingTugs > 0)
         OpSelectBargeTugs.Enabled = (NbTowingTugs > 0)
         OpSelectBargeAnchorsTugs.Enabled = (NbTowingTugs > 0)

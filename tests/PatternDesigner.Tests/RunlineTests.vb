@@ -98,6 +98,7 @@ Public Class RunlineTests
         Assert.Equal(110200, StepList(2).NorthingRef, 3)
         Assert.Equal(180, StepList(1).Heading, 3)
         Assert.True(Form.OpSelectBarge.Enabled)
+        Assert.False(Form.OpSelectTug.Enabled)
 
         ' The demo limit stops at 3 steps.
         Form.RunlinewizardToolStripMenuItem.PerformClick()
@@ -132,7 +133,7 @@ Public Class RunlineTests
         Assert.False(Form.PanelWizard1.Visible)
         Assert.True(Form.OpSelectBarge.Checked)
         Assert.True(Form.OpSelectAnchor.Enabled)
-        ' With no towing tugs the three tug modes stay off, as MoveToStep leaves them.
+        ' With no towing tugs the three tug modes stay off, as at start-up.
         Assert.False(Form.OpSelectTug.Enabled)
         Assert.False(Form.OpSelectBargeTugs.Enabled)
         Assert.False(Form.OpSelectBargeAnchorsTugs.Enabled)
