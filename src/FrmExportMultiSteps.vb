@@ -544,6 +544,7 @@ Public Class FrmExportMultiSteps
             Next
 
             Lcad.DrwSave(HdlDrawMain, GenericPathName + "_Global.dwg", 0, 0)
+            Barge = FrmMain.CopyBarge(StepList(0))
 
             If ExportMulti.IncludeDisplayInDwgGlobal = 0 Then
                 For Each LineToRemove As GraphObjectFromFile In DisplayLines
@@ -721,6 +722,7 @@ Public Class FrmExportMultiSteps
                 ProgressBarTask.Value = StepEdit + 1
                 Me.Refresh()
             Next
+            Barge = FrmMain.CopyBarge(StepList(0))
             FrmMain.DrawGraph()
 
             Dim MinE1, MinN1, MaxE1, MaxN1 As Double

@@ -100,8 +100,9 @@ Public Class FrmLinesOptions
         MapViewBackgroundColor = LblSampleMapView.BackColor
         PositionFontColor = LblFontSample.ForeColor
         PositionFont = LblFontSample.Font
-        ' Val reads only a leading number; text with no leading digits gives 0.
-        FixedFont.Size = Val(TxtFixedFontSize.Text)
+        ' The size changes only when the text reads as a number from 0.1 to 1000, the range the
+        ' box's check asks for; other text keeps the previous size.
+        If IsNumeric(TxtFixedFontSize.Text) AndAlso Val(TxtFixedFontSize.Text) >= 0.1 And Val(TxtFixedFontSize.Text) <= 1000 Then FixedFont.Size = Val(TxtFixedFontSize.Text)
         FixedFont.HeadingFontScaleFactor = NumUDHeading.Value
         FixedFont.AnchorNameFontScaleFactor = NumUDAnchorName.Value
         FixedFont.RangeBrgFontScaleFactor = NumUDRangeBearing.Value
@@ -160,7 +161,7 @@ Public Class FrmLinesOptions
             ' The sample's colour is reapplied from the font colour swatch.
             LblFontSample.ForeColor = LblSampleFontColor.BackColor
         Catch ex As Exception
-            MsgBox("Font not supported, please choose another font", 48 & 0, "Font not supported")
+            MsgBox("Font not supported, please choose another font", 48 + 0, "Font not supported")
         End Try
 
     End Sub
@@ -236,7 +237,7 @@ Public Class FrmLinesOptions
         ' IsNumeric is checked first so the range test below reads the whole entry through Val.
         If Not IsNumeric(TxtFixedFontSize.Text) Then
             MsgBox("You must enter a numeric value for fixed font size", MsgBoxStyle.Critical, "Invalid font size")
-            ' Refocusing does not cancel leaving the box; OK still reads whatever text is there.
+            ' Refocusing does not cancel leaving the box; OK then keeps the previous size.
             TxtFixedFontSize.Focus()
         ElseIf Val(TxtFixedFontSize.Text) < 0.1 Or Val(TxtFixedFontSize.Text) > 1000 Then
             MsgBox("You must enter a numeric value for fixed font size between 0.1m and 1000m", MsgBoxStyle.Critical, "Invalid font size")

@@ -230,12 +230,13 @@ Public Class FrmOffsets
             End If
 
             ' Likewise, fairleads are padded up to NbFairleads, the lowest count the combo offers.
+            ' Picking that count may already pad the list through the combo's handler.
             If StepList.Count > 1 AndAlso ListTempoFairleads.Count < NbFairleads Then
                 CboNbFairleads.SelectedIndex = 0
-                Do
+                Do While ListTempoFairleads.Count < NbFairleads
                     TempoFairlead = New DefBasicOffset With {.Nom = "F" & (ListTempoFairleads.Count + 1).ToString, .dX = 0, .dY = 0}
                     ListTempoFairleads.Add(TempoFairlead)
-                Loop Until ListTempoFairleads.Count = NbFairleads
+                Loop
             End If
 
             DGOffsets.DataSource = Nothing

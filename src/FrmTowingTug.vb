@@ -237,11 +237,14 @@ Public Class FrmTowingTug
             ' The registry has already been written at this point. A failed read shows the message
             ' and leaves the step file unchanged and the dialog open.
             myTr = New System.IO.StreamReader(MyDoc & "\MemoFile.xml")
+            ' The steps are replaced only once the file has been read.
+            Dim ReadSteps As List(Of DefBarge) = CType(mySer.Deserialize(myTr), List(Of DefBarge))
             StepList.Clear()
-            StepList = CType(mySer.Deserialize(myTr), List(Of DefBarge))
+            StepList = ReadSteps
             myTr.Close()
 
         Catch ex As Exception
+            If myTr IsNot Nothing Then myTr.Close()
             MsgBox("PatternDesigner encountered a problem and cannot update the vessels", vbCritical, "Unable to open vessels")
             Exit Sub
         End Try
@@ -251,8 +254,8 @@ Public Class FrmTowingTug
             Barge1.Nom = Barge.Nom
 
             Try
-                Barge1.Shape.ShortName = Path.GetFileNameWithoutExtension(ListBoats.Item(0).shape.name)
-                Barge1.Shape.Name = Path.GetFileName(ListBoats.Item(0).shape.name)
+                Barge1.Shape.ShortName = Path.GetFileNameWithoutExtension(ListBoats.Item(0).shape.longname)
+                Barge1.Shape.Name = Path.GetFileName(ListBoats.Item(0).shape.longname)
                 Barge1.Shape.LongName = ListBoats.Item(0).shape.longname
                 Barge1.Shape.PathName = Path.GetDirectoryName(ListBoats.Item(0).shape.longname)
             Catch ex As Exception
@@ -262,6 +265,16 @@ Public Class FrmTowingTug
                 Barge1.Shape.PathName = ""
             End Try
 
+        Next
+
+        ' The tugs deleted in this dialog leave every step by their own index, so the others
+        ' keep their positions and connections.
+        For LpTug = TempoBarge.Tugs.Count - 1 To 0 Step -1
+            If Not ListBoats.Contains(TempoBarge.Tugs(LpTug)) Then
+                For Each BargeIHM In StepList
+                    BargeIHM.Tugs.RemoveAt(LpTug)
+                Next
+            End If
         Next
 
         'correction pour eviter le plantage
@@ -299,9 +312,9 @@ Public Class FrmTowingTug
 
             'il y a effacement du dernier tug
             For Each BargeIHM In StepList
-                ' This removes from the end. For example y = 3 and NbTowingTugs = 1 drops step
-                ' tugs 1 and 2 by index. Deleting a middle tug therefore keeps the step data by
-                ' position, and the loop below re-applies names and shapes from ListBoats.
+                ' This removes from the end, for steps that still hold more tugs than the dialog
+                ' once the deleted ones are gone. For example y = 3 and NbTowingTugs = 1 drops step
+                ' tugs 1 and 2 by index; the loop below re-applies names and shapes from ListBoats.
                 BargeIHM.Tugs.RemoveRange(NbTowingTugs, y - NbTowingTugs)
             Next
 
@@ -314,8 +327,8 @@ Public Class FrmTowingTug
                 LpTug = Barge1.Tugs.IndexOf(oTugs) + 1
                 oTugs.Nom = ListBoats.Item(LpTug).nom
                 Try
-                    oTugs.Shape.ShortName = Path.GetFileNameWithoutExtension(ListBoats.Item(LpTug).shape.name)
-                    oTugs.Shape.Name = Path.GetFileName(ListBoats.Item(LpTug).shape.name)
+                    oTugs.Shape.ShortName = Path.GetFileNameWithoutExtension(ListBoats.Item(LpTug).shape.longname)
+                    oTugs.Shape.Name = Path.GetFileName(ListBoats.Item(LpTug).shape.longname)
                     oTugs.Shape.LongName = ListBoats.Item(LpTug).shape.longname
                     oTugs.Shape.PathName = Path.GetDirectoryName(ListBoats.Item(LpTug).shape.longname)
                 Catch ex As Exception

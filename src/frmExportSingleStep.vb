@@ -152,6 +152,10 @@ Public Class FrmExportSingleStep
                 ElseIf Retour = MsgBoxResult.No Then
                     PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.dwg", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
                 Else
+                    ' Cancel puts the recorded entities back as they were before leaving.
+                    For Each HdlSuppr In TempoDeleted
+                        Lcad.PropPutBool(HdlSuppr, 3026, False)
+                    Next
                     Exit Sub
                 End If
             End If
@@ -206,7 +210,7 @@ Public Class FrmExportSingleStep
 
             ' The scale is pixels per drawing unit across the current view, e.g. 2000 px over a
             ' view 500 units wide gives 4. A zero or negative return means the raster was not
-            ' written, so the PNG step is skipped.
+            ' written: the message is shown and the dialog stays open for a smaller size.
             If Lcad.ViewRasterize(HdlViewMain, PathName & "\TempBmp.bmp", Xmin, Ymin, Xmax, Ymax, ExportSingle.JpgSize / (Xmax - Xmin)) > 0 Then
 
                 ' GDI+ opens the path as it is written, so it gets this system's separator.
@@ -219,6 +223,7 @@ Public Class FrmExportSingleStep
                 File.Delete(PathName & "\TempBmp.bmp")
             Else
                 MsgBox("Picture was not exported, try to export it using a smaller size", MsgBoxStyle.Critical, "Image export failed")
+                Exit Sub
             End If
 
         End If

@@ -28,15 +28,20 @@ Public Class DialogTests
         Next
         Assert.Equal("Offset1", Barge.Offsets(7).Nom)
 
-        File.WriteAllLines(FileName, Lines.Take(7).Concat({"Mooring;5;-3"}))
+        ' A file of five fairleads, loaded with seven picked, is padded to the six the steps hold.
+        File.WriteAllLines(FileName, Lines.Skip(1).Take(6).Concat({"Mooring;5;-3"}))
         Dim Loaded As String = ""
+        Dim Fairleads As Integer = 0
         Answer(DialogResult.OK, Sub() Form.OffsetsToolStripMenuItem.PerformClick(),
                InDialog(Of FrmOffsets)(Sub(Offsets)
+                                           Offsets.CboNbFairleads.SelectedIndex = 1
                                            Offsets.BtnLoadOffsetsFairleads.PerformClick()
                                            Loaded = Offsets.DGOffsets.Item(0, 0).Value.ToString
+                                           Fairleads = Offsets.DGFairleads.Rows.Count
                                            Offsets.BtnCancel.PerformClick()
                                        End Sub, FileName))
         Assert.Equal("Mooring", Loaded)
+        Assert.Equal(6, Fairleads)
         Assert.Equal("Offset1", Barge.Offsets(7).Nom)
         Assert.Equal("1", Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Offsets", "Number", Nothing).ToString)
     End Sub
@@ -63,8 +68,11 @@ Public Class DialogTests
             Assert.Equal("Pontoon", Brg.Nom)
             Assert.Equal({ShapeName, "Tug2"}, Brg.Tugs.Select(Function(Tug) Tug.Nom))
             Assert.Equal(FileName, Brg.Tugs(0).Shape.LongName)
+            Assert.Equal(ShapeName & ".shp", Brg.Tugs(0).Shape.Name)
         Next
         Assert.True(Form.OpSelectTug.Enabled)
+        Form.OpSelectTug.Checked = True
+        TypeInCell(Form.DGTugs, 1, 1, "45")
 
         Answer(DialogResult.OK, Sub() Form.TowingTugsToolStripMenuItem.PerformClick(),
                InDialog(Of FrmTowingTug)(Sub(Boats)
@@ -75,9 +83,12 @@ Public Class DialogTests
                                              Boats.BtnOK.PerformClick()
                                          End Sub, FileName))
         Assert.All(StepList, Sub(Brg) Assert.Equal("Tug2", Brg.Tugs.Single.Nom))
+        ' The tug left keeps its own data.
+        Assert.Equal(45, Barge.Tugs.Single.Heading)
         Assert.Equal("1", Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Boats\Towing tugs", "Number", Nothing).ToString)
         ' The chosen file is the barge's shape in every step, and still is at the next start.
         Assert.All(StepList, Sub(Brg) Assert.Equal(FileName, Brg.Shape.LongName))
+        Assert.All(StepList, Sub(Brg) Assert.Equal(ShapeName & ".shp", Brg.Shape.Name))
         StartProgram(True)
         Assert.Equal(FileName, Barge.Shape.LongName)
         Assert.DoesNotContain(FileName, MissingShape)
@@ -87,6 +98,7 @@ Public Class DialogTests
     Public Sub DisplayOptionsAreSavedAndApplied()
         ClearRegistry()
         SetRegistry("Options", "Tug line width", CInt(CstLineWidth.CstMedium))
+        SetRegistry("Options", "Anchor line width", CInt(CstLineWidth.CstLarge))
         Dim Form As FrmMain = StartProgram(True)
         Answer(DialogResult.OK, Sub() Form.DisplayOptionsMenu.PerformClick(),
                Sub(Dialog)
@@ -98,6 +110,7 @@ Public Class DialogTests
         Assert.Equal(15, Lcad.PropGetFloat(Barge.Anchors(0).MLB(0).Hdl, 3535))
         ' The width buttons untouched, the widths stay.
         Assert.Equal(CstLineWidth.CstMedium, TugLineWidth)
+        Assert.Equal(CstLineWidth.CstLarge, AnchorLineWidth)
         StartProgram(True)
         Assert.Equal(15.0F, MLBSize)
     End Sub

@@ -95,6 +95,17 @@ Public Class FileTests
         Dialog.ChkExportDWG.Checked = False
         Assert.Contains("File already exists", Answer(DialogResult.No, Sub() Dialog.BtnOK.PerformClick()))
         Assert.Equal(2, Directory.GetFiles(Doc("\ExportFiles\SingleSteps"), Name & "*.png").Length)
+
+        ' Cancel at the drawing's overwrite question leaves the hidden entities as they were.
+        Form.ExportSingleStepToolStripMenu.PerformClick()
+        Dialog = Application.OpenForms.OfType(Of FrmExportSingleStep).Single
+        Dialog.TxtGenericFileName.Text = Name
+        Dialog.ChkExportWpt.Checked = False
+        Dialog.ChkExportDWG.Checked = True
+        Dialog.ChkExportIMG.Checked = False
+        Assert.Contains("File already exists", Answer(DialogResult.Cancel, Sub() Dialog.BtnOK.PerformClick()))
+        Assert.Equal("Hidden", Lcad.PropGetStr(Barge.HdlFTCoord, 3013))
+        Assert.False(Lcad.PropGetBool(Barge.HdlFTCoord, 3026))
     End Sub
 
     <Fact>
