@@ -333,8 +333,8 @@ Partial Public Class FrmMain
         'Read the XML document
         '
         Barge = New DefBarge
+        Dim Reader As System.IO.TextReader = Nothing
         Try
-            Dim Reader As System.IO.TextReader
             Dim XmlDoc = New XmlSerializer(GetType(List(Of DefBarge)))
             Reader = New StreamReader(FileName)
             ' The list is replaced only once the file has been read. If Deserialize throws, the
@@ -342,6 +342,7 @@ Partial Public Class FrmMain
             StepList = CType(XmlDoc.Deserialize(Reader), List(Of DefBarge))
             Reader.Close()
         Catch E As Exception
+            If Reader IsNot Nothing Then Reader.Close()
             MsgBox("PatternDesigner didn't succeed to open the step definition file", MsgBoxStyle.Critical, "Unable to open step definition file")
             Exit Sub
         End Try

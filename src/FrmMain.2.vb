@@ -48,6 +48,7 @@ Partial Public Class FrmMain
         NbTowingTugs = IIf(sTemp Is Nothing, 0, sTemp)
         Dim oTug As New DefTug
         iNbTugs = NbTowingTugs
+        Barge.Tugs.Clear()
         For i = 1 To iNbTugs
             oTug = New DefTug
             sTemp = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Boats\Towing tug" & i.ToString, "ShapeFile", Nothing)

@@ -210,9 +210,9 @@ Partial Public Class FrmMain
 
         ' OnValidation writes back to Barge only when the box validates, normally on losing
         ' focus. The "0.00" format shows two decimals, so 123.456 appears as 123.46.
-        TxtCRPHdg.DataBindings.Add("Text", BindHdg, "Heading", True, DataSourceUpdateMode.OnValidation, vbNull, "0.00")
-        TxtCRPEasting.DataBindings.Add("Text", BindEasting, "EastingRef", True, DataSourceUpdateMode.OnValidation, vbNull, "0.00")
-        TxtCRPNorthing.DataBindings.Add("Text", BindNorthing, "NorthingRef", True, DataSourceUpdateMode.OnValidation, vbNull, "0.00")
+        TxtCRPHdg.DataBindings.Add("Text", BindHdg, "Heading", True, DataSourceUpdateMode.OnValidation, Nothing, "0.00")
+        TxtCRPEasting.DataBindings.Add("Text", BindEasting, "EastingRef", True, DataSourceUpdateMode.OnValidation, Nothing, "0.00")
+        TxtCRPNorthing.DataBindings.Add("Text", BindNorthing, "NorthingRef", True, DataSourceUpdateMode.OnValidation, Nothing, "0.00")
 
         BindingSourceMain.DataSource = Barge
 

@@ -115,8 +115,6 @@ Partial Public Class FrmMain
                 ' the tug check below on this call.
                 Exit Sub
             End If
-            StoreForUndo(UndoClass.CstAction.Move, "Anchor connected/disconnected")
-            Me.DGAnchors.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
         'tugs
         If Me.DGTugs.IsCurrentCellDirty OrElse (sender Is DGTugs AndAlso Not Equals(DGTugs.CurrentCell.Value, DGTugs.CurrentCell.EditedFormattedValue)) Then
@@ -173,12 +171,12 @@ Partial Public Class FrmMain
 
         'special treatment for checkboxes
         'Numeric validation
-        If e.ColumnIndex > 1 Then
+        If e.ColumnIndex > 1 AndAlso e.ColumnIndex < 6 Then
             'entered value
             'validate entered value
             Select Case e.ColumnIndex
-                ' Columns 0 and 1 (name and connected) are not checked. Coordinates accept plus or
-                ' minus 10,000,000, bounds included.
+                ' Columns 0 and 1 (name and connected) and 6 (dashed, stored on its click) are not
+                ' checked. Coordinates accept plus or minus 10,000,000, bounds included.
                 Case 2, 3
                     If Not (IsNumeric(e.FormattedValue)) Then
                         MsgBox("You must enter coordinates value between -10.000.000 and +10.000.000", MsgBoxStyle.Critical, "Invalid coordinate")

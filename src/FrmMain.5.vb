@@ -187,7 +187,7 @@ Partial Public Class FrmMain
         Dim myE As New CancelEventArgs
         TxtCRPHdg_Validating(sender, myE)
         Dim MyE2 As New EventArgs
-        TxtCRPHdg_Validated(sender, MyE2)
+        If Not myE.Cancel Then TxtCRPHdg_Validated(sender, MyE2)
 
     End Sub
 
@@ -237,7 +237,7 @@ Partial Public Class FrmMain
         Dim myE As New CancelEventArgs
         CRPCoordinates_Validating(sender, myE)
         Dim MyE2 As New EventArgs
-        TxtCRPEasting_Validated(sender, MyE2)
+        If Not myE.Cancel Then TxtCRPEasting_Validated(sender, MyE2)
     End Sub
 
     Private Sub TxtCRPNorthing_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtCRPNorthing.Validated
@@ -273,7 +273,7 @@ Partial Public Class FrmMain
         Dim myE As New CancelEventArgs
         CRPCoordinates_Validating(sender, myE)
         Dim MyE2 As New EventArgs
-        TxtCRPNorthing_Validated(sender, MyE2)
+        If Not myE.Cancel Then TxtCRPNorthing_Validated(sender, MyE2)
     End Sub
 
     Private Sub BtnMove_Click(sender As Object, e As EventArgs) Handles BtnMove.Click

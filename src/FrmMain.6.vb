@@ -328,7 +328,7 @@ Partial Public Class FrmMain
                         For Ind2 = 0 To 9
                             MLBItem = New DefMLB
                             MLBItem.Distance = 0
-                            Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, Anch.Easting, Anch.Northing, 1, 0)
+                            MLBItem.Hdl = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, Anch.Easting, Anch.Northing, 1, 0)
                             Lcad.PropPutStr(MLBItem.Hdl, 3013, "MLB")
                             Anch.MLB.Add(MLBItem)
                         Next

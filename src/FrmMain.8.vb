@@ -101,7 +101,7 @@ Partial Public Class FrmMain
                         ' lets the handle copy below find an entry for each index.
                         For indMLB = 0 To 19
                             TMLB = New DefMLB With {.Distance = 0.0F}
-                            Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, AnchorStep.Easting, AnchorStep.Northing, 1.0, 0.0)
+                            TMLB.Hdl = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, AnchorStep.Easting, AnchorStep.Northing, 1.0, 0.0)
                             Lcad.PropPutStr(TMLB.Hdl, 3013, "MLB")
                             AnchorStep.MLB.Add(TMLB)
                         Next
@@ -268,7 +268,7 @@ Partial Public Class FrmMain
                         ' before the handle copy below.
                         For indMLB = 0 To 9
                             TMLB = New DefMLB With {.Distance = 0.0F}
-                            Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, AnchorStep.Easting, AnchorStep.Northing, 1.0, 0.0)
+                            TMLB.Hdl = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, AnchorStep.Easting, AnchorStep.Northing, 1.0, 0.0)
                             Lcad.PropPutStr(TMLB.Hdl, 3013, "MLB")
                             AnchorStep.MLB.Add(TMLB)
                         Next

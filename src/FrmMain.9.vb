@@ -199,8 +199,9 @@ Partial Public Class FrmMain
                 MoveToStep(StepInd)
             Case UndoClass.CstAction.DeleteStep
                 StepList.RemoveAt(UndoSteps.Item(UndoStepIndice).StepNumber)
-                ' Removing at or before the displayed step moves the display back by one.
-                If StepInd >= UndoSteps.Item(UndoStepIndice).StepNumber Then
+                ' Removing at or before the displayed step moves the display back by one, but not
+                ' before the first step.
+                If StepInd >= UndoSteps.Item(UndoStepIndice).StepNumber AndAlso StepInd > 0 Then
                     StepInd -= 1
                 End If
                 MoveToStep(StepInd)

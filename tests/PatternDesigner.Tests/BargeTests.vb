@@ -13,6 +13,9 @@ Public Class BargeTests
         Answer(DialogResult.OK, Sub() CallPrivate(Form, "TxtCRPHdg_Validating", Form.TxtCRPHdg, Refused))
         Assert.True(Refused.Cancel)
         Assert.Contains("Invalid heading", Captions)
+        ' Enter on the refused heading leaves the barge as it was.
+        Answer(DialogResult.OK, Sub() CallPrivate(Form.TxtCRPHdg, "OnKeyDown", New KeyEventArgs(Keys.Enter)))
+        Assert.Equal(0, Barge.Heading)
 
         Dim A1E As Double = Barge.Anchors(0).Easting
         Dim Undos As Integer = UndoSteps.Count
@@ -38,6 +41,9 @@ Public Class BargeTests
         Form.TxtCRPEasting.Text = "111000"
         CallPrivate(Form, "TxtCRPEasting_Validated", Form.TxtCRPEasting, EventArgs.Empty)
         Assert.Equal(111020, Barge.Offsets(0).Easting, 3)
+        Form.TxtCRPEasting.Text = "abc"
+        Assert.Contains("Invalid coordinates", Answer(DialogResult.OK, Sub() CallPrivate(Form.TxtCRPEasting, "OnKeyDown", New KeyEventArgs(Keys.Enter))))
+        Assert.Equal(111000, Barge.EastingRef, 3)
     End Sub
 
     <Fact>
@@ -117,10 +123,13 @@ Public Class BargeTests
         ClickCell(Form.DGAnchors, 6, 1)
         Assert.True(Barge.Anchors(1).Dashed)
         Assert.Equal("Dashed", Lcad.PropGetStr(Barge.Anchors(1).HdlLine, 3010))
-        Assert.True(UndoSteps.Count > Undos)
+        Assert.Equal(Undos + 1, UndoSteps.Count)
         ClickCell(Form.DGAnchors, 1, 2)
         Assert.False(Barge.Anchors(2).Connected)
         Assert.Equal("Hidden", Lcad.PropGetStr(Barge.Anchors(2).HdlLine, 3013))
+        ' One undo gives the connection back.
+        Form.UndoToolStripMenuItem.PerformClick()
+        Assert.True(Barge.Anchors(2).Connected)
     End Sub
 
     <Fact>

@@ -54,6 +54,14 @@ Public Class StepTests
         Assert.Equal("Towing steps definition - Step 3 of 3", Form.GrpTowing.Text)
         Form.BtnPreviousStep.PerformClick()
         Assert.Equal({110100.0, 110100.0, 110600.0}, StepList.Select(Function(Brg) Math.Round(Brg.EastingRef, 3)))
+
+        ' Redo of deleting the first step, shown again after the undo, shows the new first step.
+        Form.BtnMoveToFirstStep.PerformClick()
+        Answer(DialogResult.Yes, Sub() Form.BtnDeleteStep.PerformClick())
+        Form.UndoToolStripMenuItem.PerformClick()
+        Form.BtnMoveToFirstStep.PerformClick()
+        Form.RedoToolStripMenuItem.PerformClick()
+        Assert.Equal("Towing steps definition - Step 1 of 2", Form.GrpTowing.Text)
     End Sub
 
     <Fact>
