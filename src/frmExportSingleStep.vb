@@ -119,6 +119,23 @@ Public Class FrmExportSingleStep
 
         'DWG
         If ChkExportDWG.Checked Then
+            PathJpg = FileName & ".dwg"
+
+            If File.Exists(PathJpg) = True Then
+                Retour = MsgBox(TxtGenericFileName.Text & ".dwg already exists. Do you want to overwrite it ?" & vbNewLine & _
+                                    "Click Yes to overwrite" & vbNewLine & _
+                                    "Click No to add date and time to filename", _
+                                    MsgBoxStyle.Critical + MsgBoxStyle.YesNoCancel, "File already exists")
+                If Retour = MsgBoxResult.Yes Then
+                    File.Delete(PathJpg)
+                ElseIf Retour = MsgBoxResult.No Then
+                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.dwg", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
+                Else
+                    ' Cancel leaves before any entity is changed.
+                    Exit Sub
+                End If
+            End If
+
             ' Every model-space entity on the "Hidden" layer gets 3026 set to True and is recorded
             ' in TempoDeleted, so the same entities can be reset to False once the DWG has been
             ' saved.
@@ -139,26 +156,6 @@ Public Class FrmExportSingleStep
                     TempoDeleted.Add(HdlEntity)
                 End If
             Loop While (HdlEntity <> 0)
-
-            PathJpg = FileName & ".dwg"
-
-            If File.Exists(PathJpg) = True Then
-                Retour = MsgBox(TxtGenericFileName.Text & ".dwg already exists. Do you want to overwrite it ?" & vbNewLine & _
-                                    "Click Yes to overwrite" & vbNewLine & _
-                                    "Click No to add date and time to filename", _
-                                    MsgBoxStyle.Critical + MsgBoxStyle.YesNoCancel, "File already exists")
-                If Retour = MsgBoxResult.Yes Then
-                    File.Delete(PathJpg)
-                ElseIf Retour = MsgBoxResult.No Then
-                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.dwg", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
-                Else
-                    ' Cancel puts the recorded entities back as they were before leaving.
-                    For Each HdlSuppr In TempoDeleted
-                        Lcad.PropPutBool(HdlSuppr, 3026, False)
-                    Next
-                    Exit Sub
-                End If
-            End If
 
             ' Display lines get 3026 set to True only for the save and are put back to False right
             ' after, so the live drawing looks the same once the DWG is written.
