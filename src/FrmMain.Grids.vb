@@ -132,7 +132,7 @@ Partial Public Class FrmMain
         '****************************************************************
 
         'if we are moving only selected objects, do not re-calculate coordinates of the anchors
-        If Barge.MoveChilds <> 0 Then GoTo 1
+        If Barge.MoveChilds <> DefBarge.cstMoveOther.None Then GoTo 1
         ' Columns 2 and 3 hold easting and northing, 4 and 5 range and relative bearing.
         Select Case e.ColumnIndex
             Case 2, 3 'we modified easting or northing
@@ -146,9 +146,9 @@ Partial Public Class FrmMain
                 Barge.Anchors(e.RowIndex).NeedRefresh = DefAnchor.cstRefreshNeeded.noneed
         End Select
 1:
-        ' Anchor rows are flagged dirty only when MoveChilds is 1 or 3; the tug handler uses 2 or
-        ' 3.
-        If Barge.MoveChilds = 1 Or Barge.MoveChilds = 3 Then
+        ' Anchor rows are flagged dirty only when the anchors move with the barge; the tug handler
+        ' asks the same of the tugs.
+        If Barge.MoveChilds = DefBarge.cstMoveOther.Move_anchor_too Or Barge.MoveChilds = DefBarge.cstMoveOther.Move_Tugs_and_Anchors_too Then
             Barge.Anchors(e.RowIndex).IsDirty = True
             Barge.IsDirty = True
         End If
@@ -282,7 +282,7 @@ Partial Public Class FrmMain
         '****************************************************************
 
         'if we are moving only selected objects, do not re-calculate coordinates of the anchors
-        If Barge.MoveChilds <> 0 Then GoTo 1
+        If Barge.MoveChilds <> DefBarge.cstMoveOther.None Then GoTo 1
         ' Columns 2 and 3 hold the reference easting and northing, 6 and 7 range and relative
         ' bearing.
         Select Case e.ColumnIndex
@@ -296,8 +296,8 @@ Partial Public Class FrmMain
                 Barge.Tugs(e.RowIndex).NeedRefresh = DefTug.cstRefreshNeeded.RangeBearingChanged
         End Select
 1:
-        ' Tug rows are flagged dirty only when MoveChilds is 2 or 3.
-        If Barge.MoveChilds = 2 Or Barge.MoveChilds = 3 Then
+        ' Tug rows are flagged dirty only when the tugs move with the barge.
+        If Barge.MoveChilds = DefBarge.cstMoveOther.Move_Tugs_too Or Barge.MoveChilds = DefBarge.cstMoveOther.Move_Tugs_and_Anchors_too Then
             Barge.Tugs(e.RowIndex).IsDirty = True
             Barge.IsDirty = True
         End If

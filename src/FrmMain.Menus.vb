@@ -125,9 +125,9 @@ Partial Public Class FrmMain
             Next
 
             'draws the list
-            Barge.MoveChilds = DefBarge.cstMoveOther.NoCMove
+            Barge.MoveChilds = DefBarge.cstMoveOther.None
             Barge.IsDirty = True
-            Barge.MoveChilds = DefBarge.cstMoveOther.CMove
+            Barge.MoveChilds = DefBarge.cstMoveOther.Move_Tugs_and_Anchors_too
             Update_Binding()
 
             ConnexionPoints.Clear()
@@ -289,9 +289,9 @@ Partial Public Class FrmMain
             Next
 
             'draws the list
-            Barge.MoveChilds = DefBarge.cstMoveOther.NoCMove
+            Barge.MoveChilds = DefBarge.cstMoveOther.None
             Barge.IsDirty = True
-            Barge.MoveChilds = DefBarge.cstMoveOther.CMove
+            Barge.MoveChilds = DefBarge.cstMoveOther.Move_Tugs_and_Anchors_too
             Update_Binding()
 
             ConnexionPoints.Clear()

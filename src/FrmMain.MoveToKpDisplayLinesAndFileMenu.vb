@@ -346,9 +346,9 @@ Partial Public Class FrmMain
 
                 Ind = Ind + 1
             Next
-            ' IsDirty is set while MoveChilds includes Dock and Tugs. MoveChilds then ends as
-            ' None, whatever value was restored above.
-            Barge.MoveChilds = DefBarge.cstMoveOther.Dock + DefBarge.cstMoveOther.Tugs
+            ' IsDirty is set while MoveChilds includes the anchors and the tugs. MoveChilds then ends
+            ' as None, whatever value was restored above.
+            Barge.MoveChilds = DefBarge.cstMoveOther.Move_anchor_too + DefBarge.cstMoveOther.Move_Tugs_too
             Barge.IsDirty = True
             Barge.MoveChilds = DefBarge.cstMoveOther.None
 

@@ -23,7 +23,7 @@ Partial Public Class FrmMain
         OldMoveValue = Barge.MoveChilds
         ' Child movement is switched off while position and heading are loaded, and the saved mode
         ' is put back at the end of this method.
-        Barge.MoveChilds = DefBarge.cstMoveOther.NONE
+        Barge.MoveChilds = DefBarge.cstMoveOther.None
 
         sTemp = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Boats\Barge", "Easting", Nothing)
         ' IIf returns Object, and the registry text is converted to the property type when it is
@@ -89,7 +89,7 @@ Partial Public Class FrmMain
 
             oTug.ConnectedObjectName = oTug.ConnectedObject.Nom
 
-            oTug.NeedRefresh = DefTug.cstRefreshNeeded.NOREFRESH
+            oTug.NeedRefresh = DefTug.cstRefreshNeeded.noneed
             Barge.Tugs.Add(oTug)
         Next
         ' Keys for tugs above the count are removed, up to tug 50. DeleteSubKey with False does

@@ -22,7 +22,7 @@ Partial Public Class FrmMain
                 EnableDisableDG(DGTugs, 1, -2, -3, 4, -6, -7)
                 ' MoveChilds decides which attached items follow the barge when it moves. The
                 ' modes that edit a single item keep the others fixed.
-                Barge.MoveChilds = DefBarge.cstMoveOther.Don_t_Move
+                Barge.MoveChilds = DefBarge.cstMoveOther.None
                 PanelMoveRangeBearing.Visible = True
                 ' The move-to-Kp panel only makes sense when at least one runline is loaded.
                 PanelMoveToKp.Visible = (Runlines.Count > 0)
@@ -37,7 +37,7 @@ Partial Public Class FrmMain
                 EnableDisableDG(DGOffsets, -1, -2)
                 EnableDisableDG(DGAnchors, 1, 2, 3, 4, 5, 6)
                 EnableDisableDG(DGTugs, -1, -2, -3, 4, -6, -7)
-                Barge.MoveChilds = DefBarge.cstMoveOther.Don_t_Move
+                Barge.MoveChilds = DefBarge.cstMoveOther.None
                 PanelMoveRangeBearing.Visible = False
                 PanelMoveToKp.Visible = False
             Case "OpSelectTug"
@@ -49,7 +49,7 @@ Partial Public Class FrmMain
                 EnableDisableDG(DGOffsets, -1, -2)
                 EnableDisableDG(DGAnchors, 1, -2, -3, -4, -5, 6)
                 EnableDisableDG(DGTugs, 1, 2, 3, 4, 5, 6, 7)
-                Barge.MoveChilds = DefBarge.cstMoveOther.Don_t_Move
+                Barge.MoveChilds = DefBarge.cstMoveOther.None
                 PanelMoveRangeBearing.Visible = False
                 PanelMoveToKp.Visible = False
             ' The barge-combination modes leave the selected tab as it is.

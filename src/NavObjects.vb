@@ -74,7 +74,6 @@ Namespace NavObjects
         Protected Placed As Boolean
 
         Public Enum cstRefreshNeeded
-            NOREFRESH
             noneed
             NortheastChanged
             RangeBearingChanged
@@ -283,14 +282,9 @@ Namespace NavObjects
         ''' </summary>
         Public Enum cstMoveOther
             None = 0
-            Don_t_Move = 0
-            NoCMove = 0
             Move_anchor_too = 1
-            Dock = 1
             Move_Tugs_too = 2
-            Tugs = 2
             Move_Tugs_and_Anchors_too = 3
-            CMove = 3
         End Enum
 
         Public Property Nom As String = ""
@@ -362,10 +356,10 @@ Namespace NavObjects
                 If Linked.ConnectedObjectIndex < Offsets.Count Then Linked.ConnectedObject = Offsets(Linked.ConnectedObjectIndex)
             Next
             For Each Anchor In Anchors
-                Anchor.FollowBarge((MoveChilds And cstMoveOther.Dock) <> 0)
+                Anchor.FollowBarge((MoveChilds And cstMoveOther.Move_anchor_too) <> 0)
             Next
             For Each Tug In Tugs
-                Tug.FollowBarge((MoveChilds And cstMoveOther.Tugs) <> 0)
+                Tug.FollowBarge((MoveChilds And cstMoveOther.Move_Tugs_too) <> 0)
             Next
         End Sub
 
