@@ -9,19 +9,19 @@ Public Class FrmLinesOptions
     Private DummyFont As Font
 
     Private Sub FrmColors_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If AnchorLineWidth = 0 Then
+        If AnchorLineWidth = CstLineWidth.CstNarrow Then
             OpAnchor1.Checked = True
         ElseIf AnchorLineWidth = CstLineWidth.CstMedium Then
             OpAnchor2.Checked = True
         Else : OpAnchor3.Checked = True
         End If
-        If TugLineWidth = 0 Then
+        If TugLineWidth = CstLineWidth.CstNarrow Then
             OpTug1.Checked = True
         ElseIf TugLineWidth = CstLineWidth.CstMedium Then
             OpTug2.Checked = True
         Else : OpTug3.Checked = True
         End If
-        If RunlinesWidth = 0 Then
+        If RunlinesWidth = CstLineWidth.CstNarrow Then
             OpRln1.Checked = True
         ElseIf RunlinesWidth = CstLineWidth.CstMedium Then
             OpRln2.Checked = True
@@ -161,7 +161,7 @@ Public Class FrmLinesOptions
             ' The sample's colour is reapplied from the font colour swatch.
             LblFontSample.ForeColor = LblSampleFontColor.BackColor
         Catch ex As Exception
-            MsgBox("Font not supported, please choose another font", 48 + 0, "Font not supported")
+            MsgBox("Font not supported, please choose another font", MsgBoxStyle.Exclamation, "Font not supported")
         End Try
 
     End Sub

@@ -152,7 +152,7 @@ Partial Public Class FrmMain
 
         For x = 0 To StepList.Count - 1
             For y = 0 To StepList(x).Anchors.Count - 1
-                For z = 0 To 19
+                For z = 0 To NumberMaxOfMLB - 1
                     If StepList(x).Anchors(y).MLB(z).Distance > 0 And z > mlbCount Then
                         mlbCount = z
                     End If

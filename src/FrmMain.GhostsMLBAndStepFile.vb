@@ -351,10 +351,10 @@ Partial Public Class FrmMain
         MlbQtyAv = StepList(0).Anchors(0).MLB.Count
         ' Each anchor is padded to 20 entries so that every anchor can fill the MLB1 to MLB20
         ' columns of its MLBList row.
-        If MlbQtyAv < 20 Then
+        If MlbQtyAv < NumberMaxOfMLB Then
             For Each StepBarge In StepList
                 For Each anc In StepBarge.Anchors
-                    For i = 1 To (20 - MlbQtyAv)
+                    For i = 1 To (NumberMaxOfMLB - MlbQtyAv)
                         NewMlb = New DefMLB With {.Distance = 0}
                         anc.MLB.Add(NewMlb)
                     Next i

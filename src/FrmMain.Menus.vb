@@ -99,7 +99,7 @@ Partial Public Class FrmMain
                     If AnchorStep.MLB.Count = 0 Then
                         ' An anchor read without MLB entries gets 20 entries with distance 0. This
                         ' lets the handle copy below find an entry for each index.
-                        For indMLB = 0 To 19
+                        For indMLB = 0 To NumberMaxOfMLB - 1
                             TMLB = New DefMLB With {.Distance = 0.0F}
                             TMLB.Hdl = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, AnchorStep.Easting, AnchorStep.Northing, 1.0, 0.0)
                             Lcad.PropPutStr(TMLB.Hdl, 3013, "MLB")

@@ -184,7 +184,7 @@ Partial Public Class FrmMain
             sTemp = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Anchors\Anchor" & i.ToString, "Dashed", Nothing)
             oAnchor.Dashed = IIf(sTemp Is Nothing, False, sTemp)
             ' Every anchor always gets 20 MLB entries. A missing range gives a distance of 0.
-            For j = 1 To 20
+            For j = 1 To NumberMaxOfMLB
                 oMLB = New DefMLB
                 sTemp = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Anchors\Anchor" & i.ToString & "\MLB" & j.ToString, "Range", Nothing)
                 oMLB.Distance = IIf(sTemp Is Nothing, 0, sTemp)

@@ -86,14 +86,14 @@ Partial Public Class FrmMain
         NewStep.StepConfig = CType(CopyBarge(Barge), DefBarge)
         UndoSteps.Add(NewStep)
         ' History is capped at 20 entries; the oldest is dropped first.
-        If UndoSteps.Count = 21 Then
+        If UndoSteps.Count = NumberMaxOfUndo + 1 Then
             UndoSteps.RemoveAt(0)
         End If
         UndoStepIndice = UndoSteps.Count - 1
         UndoToolStripMenuItem.Enabled = True
         TSBtnUndo.Enabled = True
         TSBtnUndo.ToolTipText = "Undo action : " & UndoSteps.Item(UndoStepIndice).Detail
-        If UndoSteps.Count = 21 Then
+        If UndoSteps.Count = NumberMaxOfUndo + 1 Then
             UndoSteps.RemoveAt(0)
         End If
     End Sub
@@ -339,8 +339,7 @@ Partial Public Class FrmMain
     Private Sub BtnDeleteStep_Click(sender As System.Object, e As System.EventArgs) Handles BtnDeleteStep.Click
         ' At least one step is always kept.
         If StepList.Count <> 1 Then
-            ' 7 is the No answer of MsgBox.
-            If CByte(MsgBox("Are you sure you want to delete this step ?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "Delete step")) = 7 Then
+            If MsgBox("Are you sure you want to delete this step ?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "Delete step") = MsgBoxResult.No Then
                 Exit Sub
             End If
             StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)

@@ -156,7 +156,7 @@ Public Class FrmOffsets
                         ' link to offsets 6 and 7.
                         newAnchor = New DefAnchor With {.Nom = "A" & step1.Anchors.Count + 1, .BearingRelative = 0, .Range = 0, .Connected = True, .ConnectedObjectIndex = step1.Anchors.Count, .ConnectedObject = step1.Offsets.Item(step1.Anchors.Count), .Easting = 0, .Northing = 0, .Dashed = False}
                         newMLB = New DefMLB With {.Distance = 0}
-                        For ind2 = 1 To 20
+                        For ind2 = 1 To NumberMaxOfMLB
                             newAnchor.MLB.Add(newMLB)
                         Next
                         step1.Anchors.Add(newAnchor)
