@@ -100,7 +100,7 @@ Public Module Declarations
     ''' Builds the drawing block for one boat from a shape file. It returns the block id, or 0 if
     ''' anything in the read or the drawing calls throws. FName is updated with its file name parts.
     ''' </summary>
-    Public Function ReadShapeFile(ByRef FName As GraphObjectFromFile, ByRef UsedDrawing As Integer, ByVal BoatIndex As Byte, Optional ByVal Ghost As Boolean = False)
+    Public Function ReadShapeFile(ByRef FName As GraphObjectFromFile, ByRef UsedDrawing As Integer, ByVal BoatIndex As Byte, Optional ByVal Ghost As Boolean = False) As Integer
         FName.Name = System.IO.Path.GetFileName(FName.LongName)
         FName.ShortName = System.IO.Path.GetFileNameWithoutExtension(FName.LongName)
         FName.PathName = System.IO.Path.GetDirectoryName(FName.LongName)

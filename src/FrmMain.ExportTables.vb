@@ -26,7 +26,7 @@ Partial Public Class FrmMain
         TableFile = MyDoc & "\Tables\" & TableFile
         ' The current barge is written back into its step slot before any step is read, so the
         ' tables for the current step show Barge as it stands now.
-        StepList(StepInd) = CType(CopyBarge(Barge), NavObjects.DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         HdlDrawTable = CreateDrawing()
         HdlWndTable = CreateWindow(Me.Handle, 16, GrpTowing.Width, MainMenuBar.Height + ToolStripMain.Height, 1, 1)
         Dim hdl As Integer = HdlDrawTable

@@ -150,11 +150,11 @@ Partial Public Class FrmMain
             MsgBox(String.Format("You must enter a numeric value for {0}.", ValueName), MsgBoxStyle.Critical, ValueName + " error")
             TxtBox.Focus()
             Return False
-        ElseIf CheckMin And Val(CDbl(TxtBox.Text) < ValMin) Then
+        ElseIf CheckMin And CDbl(TxtBox.Text) < ValMin Then
             MsgBox(String.Format("You must enter a value greater than {0} for {1}.", ValMin, ValueName), MsgBoxStyle.Critical, ValueName + " error")
             TxtBox.Focus()
             Return False
-        ElseIf CheckMax And Val(CDbl(TxtBox.Text) > ValMax) Then
+        ElseIf CheckMax And CDbl(TxtBox.Text) > ValMax Then
             MsgBox(String.Format("You must enter a value smaller than {0} for {1}.", ValMax, ValueName), MsgBoxStyle.Critical, ValueName + " error")
             TxtBox.Focus()
             Return False

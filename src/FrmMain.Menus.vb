@@ -180,9 +180,9 @@ Partial Public Class FrmMain
 
         'Enables step's movement  
         GrpTowing.Text = String.Format("Towing steps definition - Step {0} of {1}", (StepInd + 1).ToString, StepList.Count.ToString)
-        BtnDeleteStep.Enabled = CType(IIf(StepList.Count > 1, True, False), Boolean)
-        BtnNextStep.Enabled = CType(IIf(StepInd < StepList.Count - 1, True, False), Boolean)
-        BtnPreviousStep.Enabled = CType(IIf(StepInd > 0, True, False), Boolean)
+        BtnDeleteStep.Enabled = (StepList.Count > 1)
+        BtnNextStep.Enabled = (StepInd < StepList.Count - 1)
+        BtnPreviousStep.Enabled = (StepInd > 0)
         BtnMoveToLastStep.Enabled = (StepList.Count > 1)
         MnuInvertSteps.Enabled = (StepList.Count > 1)
     End Sub
@@ -327,9 +327,9 @@ Partial Public Class FrmMain
 
         'Enables step's movement  
         GrpTowing.Text = String.Format("Towing steps definition - Step {0} of {1}", (StepInd + 1).ToString, StepList.Count.ToString)
-        BtnDeleteStep.Enabled = CType(IIf(StepList.Count > 1, True, False), Boolean)
-        BtnNextStep.Enabled = CType(IIf(StepInd < StepList.Count - 1, True, False), Boolean)
-        BtnPreviousStep.Enabled = CType(IIf(StepInd > 0, True, False), Boolean)
+        BtnDeleteStep.Enabled = (StepList.Count > 1)
+        BtnNextStep.Enabled = (StepInd < StepList.Count - 1)
+        BtnPreviousStep.Enabled = (StepInd > 0)
         BtnMoveToLastStep.Enabled = (StepList.Count > 1)
         MnuInvertSteps.Enabled = (StepList.Count > 1)
     End Sub
@@ -347,7 +347,7 @@ Partial Public Class FrmMain
         If Not Reponse = MsgBoxResult.Yes Then Exit Sub
         ' The list is reversed in place but StepInd is kept, so the view shows the mirrored step.
         ' For example, with 5 steps, index 1 now shows what was index 3.
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         StepList.Reverse()
         MoveToStep(StepInd)
         FileDirty = True

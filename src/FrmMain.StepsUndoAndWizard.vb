@@ -83,7 +83,7 @@ Partial Public Class FrmMain
         NewStep.Detail = OpDetail
         NewStep.StepNumber = StepInd
         ' The stored config is a copy, so later edits to Barge do not alter the history entry.
-        NewStep.StepConfig = CType(CopyBarge(Barge), DefBarge)
+        NewStep.StepConfig = CopyBarge(Barge)
         UndoSteps.Add(NewStep)
         ' History is capped at 20 entries; the oldest is dropped first.
         If UndoSteps.Count = NumberMaxOfUndo + 1 Then
@@ -101,18 +101,18 @@ Partial Public Class FrmMain
     Public Sub ApplyUndo()
 
         ' The displayed step is written back first so its unsaved edits survive the list change.
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         Select Case UndoSteps.Item(UndoStepIndice).Action
             Case UndoClass.CstAction.Move
                 Dim tmpBarge As New DefBarge
                 ' Move is undone by swapping the stored config with the step's current one, so the
                 ' same entry can be redone by the same swap.
-                tmpBarge = CType(CopyBarge(StepList(UndoSteps.Item(UndoStepIndice).StepNumber)), DefBarge)
-                StepList(UndoSteps.Item(UndoStepIndice).StepNumber) = CType(CopyBarge(UndoSteps.Item(UndoStepIndice).StepConfig), DefBarge)
-                UndoSteps.Item(UndoStepIndice).StepConfig = CType(CopyBarge(tmpBarge), DefBarge)
+                tmpBarge = CopyBarge(StepList(UndoSteps.Item(UndoStepIndice).StepNumber))
+                StepList(UndoSteps.Item(UndoStepIndice).StepNumber) = CopyBarge(UndoSteps.Item(UndoStepIndice).StepConfig)
+                UndoSteps.Item(UndoStepIndice).StepConfig = CopyBarge(tmpBarge)
                 ' Barge is reloaded only when the affected step is the one on screen.
                 If StepInd = UndoSteps.Item(UndoStepIndice).StepNumber Then
-                    Barge = CType(CopyBarge(StepList(StepInd)), DefBarge)
+                    Barge = CopyBarge(StepList(StepInd))
                 End If
                 MoveToStep(StepInd)
             Case UndoClass.CstAction.AddStep, UndoClass.CstAction.InsertStep
@@ -133,12 +133,12 @@ Partial Public Class FrmMain
                 If UndoSteps.Item(UndoStepIndice).StepNumber = StepList.Count Then
                     WorkInd = StepList.Count
                     StepList.Add(New DefBarge)
-                    StepList(WorkInd) = CType(CopyBarge(UndoSteps.Item(UndoStepIndice).StepConfig), DefBarge)
+                    StepList(WorkInd) = CopyBarge(UndoSteps.Item(UndoStepIndice).StepConfig)
                     MoveToStep(StepInd)
                 Else
                     WorkInd = UndoSteps.Item(UndoStepIndice).StepNumber
                     StepList.Insert(WorkInd, New DefBarge)
-                    StepList(WorkInd) = CType(CopyBarge(UndoSteps.Item(UndoStepIndice).StepConfig), DefBarge)
+                    StepList(WorkInd) = CopyBarge(UndoSteps.Item(UndoStepIndice).StepConfig)
                     If StepInd >= WorkInd Then
                         StepInd += 1
                     End If
@@ -177,19 +177,19 @@ Partial Public Class FrmMain
         Select Case UndoSteps.Item(UndoStepIndice).Action
             Case UndoClass.CstAction.Move
                 Dim tmpBarge As New DefBarge
-                tmpBarge = CType(CopyBarge(StepList(UndoSteps.Item(UndoStepIndice).StepNumber)), DefBarge)
-                StepList(UndoSteps.Item(UndoStepIndice).StepNumber) = CType(CopyBarge(UndoSteps.Item(UndoStepIndice).StepConfig), DefBarge)
-                UndoSteps.Item(UndoStepIndice).StepConfig = CType(CopyBarge(tmpBarge), DefBarge)
+                tmpBarge = CopyBarge(StepList(UndoSteps.Item(UndoStepIndice).StepNumber))
+                StepList(UndoSteps.Item(UndoStepIndice).StepNumber) = CopyBarge(UndoSteps.Item(UndoStepIndice).StepConfig)
+                UndoSteps.Item(UndoStepIndice).StepConfig = CopyBarge(tmpBarge)
                 If StepInd = UndoSteps.Item(UndoStepIndice).StepNumber Then
-                    Barge = CType(CopyBarge(StepList(StepInd)), DefBarge)
+                    Barge = CopyBarge(StepList(StepInd))
                 End If
             Case UndoClass.CstAction.AddStep
-                StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+                StepList(StepInd) = CopyBarge(Barge)
                 StepList.Add(UndoSteps.Item(UndoStepIndice).StepConfig)
                 StepInd = StepList.Count - 1
                 MoveToStep(StepList.Count - 1)
             Case UndoClass.CstAction.InsertStep
-                StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+                StepList(StepInd) = CopyBarge(Barge)
                 ' The step is put back at the index recorded when it was first inserted.
                 StepList.Insert(UndoSteps.Item(UndoStepIndice).StepNumber, UndoSteps.Item(UndoStepIndice).StepConfig)
                 ' Inserting at or before the displayed step moves the display on by one.
@@ -239,12 +239,12 @@ Partial Public Class FrmMain
         MovChild = Barge.MoveChilds
         Barge = New DefBarge
         ' Barge is a copy, so edits stay out of StepList until a handler writes Barge back.
-        Barge = CType(CopyBarge(StepList.Item(Indice)), DefBarge)
+        Barge = CopyBarge(StepList.Item(Indice))
         Barge.MoveChilds = MovChild
         GrpTowing.Text = String.Format("Towing steps definition - Step {0} of {1}", Indice + 1, StepList.Count)
-        BtnDeleteStep.Enabled = CType(IIf(StepList.Count > 1, True, False), Boolean)
-        BtnNextStep.Enabled = CType(IIf(StepInd < StepList.Count - 1, True, False), Boolean)
-        BtnPreviousStep.Enabled = CType(IIf(StepInd > 0, True, False), Boolean)
+        BtnDeleteStep.Enabled = (StepList.Count > 1)
+        BtnNextStep.Enabled = (StepInd < StepList.Count - 1)
+        BtnPreviousStep.Enabled = (StepInd > 0)
         BtnMoveToFirstStep.Enabled = (StepInd > 0)
         BtnMoveToLastStep.Enabled = (StepInd < (StepList.Count - 1))
 
@@ -267,17 +267,17 @@ Partial Public Class FrmMain
             ' The demo limit is checked before anything changes, so a refused add leaves the steps
             ' untouched.
             If StepList.Count = 3 Then
-                MsgBox("In demo mode, you cannot have more than 3 steps", CType(MsgBoxStyle.Critical, MsgBoxStyle), "Demo mode restriction")
+                MsgBox("In demo mode, you cannot have more than 3 steps", MsgBoxStyle.Critical, "Demo mode restriction")
                 Exit Sub
             End If
         End If
         ' Writes the current edits back before StepInd moves to the new step.
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         ' Count before the Add equals the index the new step will take.
         StepInd = StepList.Count
         StepList.Add(New DefBarge)
         ' The new step starts as a copy of the step shown before.
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         MoveToStep(StepList.Count - 1)
         FileDirty = True
         If DemoMode Then
@@ -292,14 +292,14 @@ Partial Public Class FrmMain
     Private Sub BtnInsertStep_Click(sender As System.Object, e As System.EventArgs) Handles BtnInsertStep.Click
         If DemoMode Then
             If StepList.Count = 3 Then
-                MsgBox("In demo mode, you cannot have more than 3 steps", CType(MsgBoxStyle.Critical, MsgBoxStyle), "Demo mode restriction")
+                MsgBox("In demo mode, you cannot have more than 3 steps", MsgBoxStyle.Critical, "Demo mode restriction")
                 Exit Sub
             End If
         End If
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         ' The copy takes the current index and the existing step moves to StepInd + 1.
         StepList.Insert(StepInd, New DefBarge)
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         MoveToStep(StepInd)
         FileDirty = True
         If DemoMode Then
@@ -313,25 +313,25 @@ Partial Public Class FrmMain
 
     Private Sub BtnPreviousStep_Click(sender As System.Object, e As System.EventArgs) Handles BtnPreviousStep.Click
         ' Edits to the shown step are written back before leaving it, or they would be lost.
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         StepInd -= 1
         MoveToStep(StepInd)
     End Sub
 
     Private Sub BtnNextStep_Click(sender As System.Object, e As System.EventArgs) Handles BtnNextStep.Click
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         StepInd += 1
         MoveToStep(StepInd)
     End Sub
 
     Private Sub BtnMoveToFirstStep_Click(sender As System.Object, e As System.EventArgs) Handles BtnMoveToFirstStep.Click
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         StepInd = 0
         MoveToStep(StepInd)
     End Sub
 
     Private Sub BtnMoveToLastStep_Click(sender As System.Object, e As System.EventArgs) Handles BtnMoveToLastStep.Click
-        StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+        StepList(StepInd) = CopyBarge(Barge)
         StepInd = StepList.Count - 1
         MoveToStep(StepInd)
     End Sub
@@ -342,7 +342,7 @@ Partial Public Class FrmMain
             If MsgBox("Are you sure you want to delete this step ?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "Delete step") = MsgBoxResult.No Then
                 Exit Sub
             End If
-            StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+            StepList(StepInd) = CopyBarge(Barge)
             ' Stored before removal, so the entry holds the deleted step's config and index.
             StoreForUndo(UndoClass.CstAction.DeleteStep, "Delete step")
             StepList.RemoveAt(StepInd)
@@ -368,7 +368,7 @@ Partial Public Class FrmMain
     ''' Deep copy by an XML round trip, so the result shares no objects with Origine and later edits
     ''' to either side leave the other unchanged.
     ''' </summary>
-    Public Function CopyBarge(ByVal Origine As DefBarge) As Object
+    Public Function CopyBarge(ByVal Origine As DefBarge) As DefBarge
         Dim Barge1 As New DefBarge
         Dim serGVIBarge As New System.Xml.Serialization.XmlSerializer(GetType(DefBarge))
         Dim monflux As New System.IO.MemoryStream        'MemoryStream necessary to avoid error "networkstream not allowing seek..."
@@ -417,8 +417,8 @@ Partial Public Class FrmMain
             Else
                 RlnSeg.Hdl = Lcad.BlockAddArc(HdlModelMain, RlnSeg.Cx, RlnSeg.Cy, Abs(RlnSeg.Radius), RlnSeg.BrgTrigoS, RlnSeg.AngleTrigo)
             End If
-            Lcad.PropPutStr(CInt(RlnSeg.Hdl), 3013, "Runlines")
-            If DisplayLines.Count <> 0 Then Lcad.EntToAbove(CInt(RlnSeg.Hdl), CInt(DisplayLines.Item(0).HdlRef))
+            Lcad.PropPutStr(RlnSeg.Hdl, 3013, "Runlines")
+            If DisplayLines.Count <> 0 Then Lcad.EntToAbove(RlnSeg.Hdl, DisplayLines.Item(0).HdlRef)
         Next
         SaveInRegistry()
         DrawGraph()
@@ -446,7 +446,7 @@ Partial Public Class FrmMain
         CboWizardSelectedOffset.Refresh()
         ' Index NbFairleads is the default offset, the same index CopyBarge falls back to for
         ' tugs.
-        CboWizardSelectedOffset.SelectedIndex = CType(NbFairleads, Integer)
+        CboWizardSelectedOffset.SelectedIndex = NbFairleads
         ' The Kp range runs from the start of the first segment to the end of the last one.
         MinKp = CSng(Curseur.SelectedRunline.RlnSeg.Item(0).SKp)
         MaxKp = CSng(Curseur.SelectedRunline.RlnSeg.Item(Curseur.SelectedRunline.RlnSeg.Count - 1).EKp)
@@ -517,7 +517,7 @@ Partial Public Class FrmMain
         For KpWork = WizardStartKp To WizardEndKp Step WizardSpacing / 1000
             ' In demo mode generation stops after 3 steps.
             If DemoMode And StepList.Count = 3 Then
-                MsgBox("In Demo mode, runline wizard cannot generate more than 3 steps", CType(MsgBoxStyle.Information, MsgBoxStyle), "Demo mode restriction")
+                MsgBox("In Demo mode, runline wizard cannot generate more than 3 steps", MsgBoxStyle.Information, "Demo mode restriction")
                 Exit For
             End If
             ProgressBarTask.Value += 1
@@ -525,8 +525,8 @@ Partial Public Class FrmMain
             StepInd = StepList.Count - 1
             ' The slot is filled first with the previous state, then overwritten once the offset
             ' has been placed.
-            StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
-            Curseur.Kp = CDbl(KpWork)
+            StepList(StepInd) = CopyBarge(Barge)
+            Curseur.Kp = KpWork
             Curseur.DOL = WizardDOL
             Curseur.FindXYWithKp()
             Curseur.CalcKP_DOL_DAL(True, 0)
@@ -539,7 +539,7 @@ Partial Public Class FrmMain
             Barge.Heading = CSng(Curseur.InterBrg)
             SaveInRegistry()
             DrawGraph()
-            StepList(StepInd) = CType(CopyBarge(Barge), DefBarge)
+            StepList(StepInd) = CopyBarge(Barge)
         Next
         ProgressBarTask.Value = 0
         StepInd = 0

@@ -204,7 +204,7 @@ Public Class FrmOffsets
             ListTempoFairleads.Clear()
             ListTempoOffsets.Clear()
             While reader.Peek >= 0
-                line = reader.ReadLine.Split(CType(";", Char))
+                line = reader.ReadLine.Split(";"c)
 
                 If NewOffset Then
                     ' CSng parses with the current culture, matching how the save writes the
