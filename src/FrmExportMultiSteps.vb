@@ -222,7 +222,6 @@ Public Class FrmExportMultiSteps
         If DemoMode = True Then
             MsgBox("You are using a test version of PatternDesigner. You cannot export these steps.", MsgBoxStyle.Critical, "Evaluation version")
             'Restore Memo Step
-            Barge = New DefBarge
             Barge = FrmMain.CopyBarge(StepList(MemoStep))
             FrmMain.DrawGraph()
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
@@ -434,7 +433,6 @@ Public Class FrmExportMultiSteps
             ' Each step is copied into Barge and redrawn before saving, so each DWG holds only
             ' that step.
             For StepEdit = 0 To StepList.Count - 1
-                Barge = New DefBarge
                 Barge = FrmMain.CopyBarge(StepList(StepEdit))
                 FrmMain.DrawGraph()
                 Lcad.DrwSave(HdlDrawMain, GenericPathName + "_Step" + (StepEdit + 1).ToString + ".dwg", 0, 0)
@@ -455,7 +453,6 @@ Public Class FrmExportMultiSteps
             ' The value starts at 1 for step 0, which is drawn directly. Steps 1 onward move it up
             ' to StepList.Count.
             ProgressBarTask.Value = 1
-            Barge = New DefBarge
             Barge = FrmMain.CopyBarge(StepList(0))
             FrmMain.DrawGraph()
             If ExportMulti.IncludeDisplayInDwgGlobal = False Then
@@ -496,7 +493,6 @@ Public Class FrmExportMultiSteps
             ' references and lines in the model. Every handle goes into ListEntList so these
             ' entities can be erased after the global file is saved.
             For StepEdit = 1 To StepList.Count - 1
-                Barge = New DefBarge
                 Barge = FrmMain.CopyBarge(StepList(StepEdit))
 
                 ' Each added entity is put on a named layer (Boats, TugLines, AnchorLines, MLB)
@@ -597,7 +593,6 @@ Public Class FrmExportMultiSteps
             ProgressBarTask.Location = New System.Drawing.Point(325, 307)
             ProgressBarTask.Value = 0
             For StepEdit = 0 To StepList.Count - 1
-                Barge = New DefBarge
                 Barge = FrmMain.CopyBarge(StepList(StepEdit))
                 FrmMain.DrawGraph()
 
@@ -649,7 +644,6 @@ Public Class FrmExportMultiSteps
             ProgressBarTask.Maximum = StepList.Count
             ProgressBarTask.Location = New System.Drawing.Point(325, 383)
             ProgressBarTask.Value = 1
-            Barge = New DefBarge
             Barge = FrmMain.CopyBarge(StepList(0))
             FrmMain.DrawGraph()
 
@@ -681,7 +675,6 @@ Public Class FrmExportMultiSteps
             Dim EntCode As Integer
             Dim TEditEast, TEditNorth As Single
             For StepEdit = 1 To StepList.Count - 1
-                Barge = New DefBarge
                 Barge = FrmMain.CopyBarge(StepList(StepEdit))
 
                 EntCode = Lcad.BlockAddBlockRef(HdlModelMain, Barge.Shape.HdlBlockDef, Barge.EastingRef, Barge.NorthingRef, 1.0, Barge.HeadingCad)

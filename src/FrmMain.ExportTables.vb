@@ -29,9 +29,7 @@ Partial Public Class FrmMain
         StepList(StepInd) = CopyBarge(Barge)
         HdlDrawTable = CreateDrawing()
         HdlWndTable = CreateWindow(Me.Handle, 16, GrpTowing.Width, MainMenuBar.Height + ToolStripMain.Height, 1, 1)
-        Dim hdl As Integer = HdlDrawTable
-        Dim pn As String = ""
-        DrwNew(hdl, pn, HdlWndTable)
+        DrwNew(HdlDrawTable, "", HdlWndTable)
         HdlModelTable = PropGetHandle(HdlDrawTable, 539)
         HdlViewTable = PropGetHandle(HdlDrawTable, 517)
         Dim BlkRectLenght As Single = 100
@@ -45,11 +43,9 @@ Partial Public Class FrmMain
         ' CumLength is never reset between steps and every block is inserted at 0,0, so each
         ' step's table is stacked above the previous one by its own baked-in Y offsets.
         For x = 0 To StepList.Count - 1
-            hdl = HdlDrawTable
-            pn = "AnchorTableStep" & x + 1
             ' Block names carry the step number, so they are unique within this freshly created
             ' drawing.
-            BlkInd = DrwAddBlock(hdl, pn, 0, 0)
+            BlkInd = DrwAddBlock(HdlDrawTable, "AnchorTableStep" & x + 1, 0, 0)
             ' The bottom note row is 10 tall and centred at CumLength + 5; its two lines sit 2.5
             ' above and below that centre.
             CumHeight = CumLength + (BlkRectLenght * 0.05)
@@ -195,9 +191,7 @@ Partial Public Class FrmMain
         CumHeight = 0
         Dim MlbStepIndex As Integer
         For x = 0 To StepList.Count - 1
-            hdl = HdlDrawTable
-            pn = "MLBTableStep" & x + 1
-            MlbStepIndex = DrwAddBlock(hdl, pn, 0, 0)
+            MlbStepIndex = DrwAddBlock(HdlDrawTable, "MLBTableStep" & x + 1, 0, 0)
             For i As Integer = 1 To Barge.Anchors.Count
                 AnchorIndex = Barge.Anchors.Count - (i - 1) - 1
                 ' Rows are 10 tall for up to 10 buoys (2 lines) and 20 tall for 15 or 20 buoys (3

@@ -23,9 +23,7 @@ Partial Public Class FrmMain
         Dim Ent, h As Integer                   ' revment handle of a barge entity
         Dim BargeTemp As DefBarge               'barge to manipulate before drawing
         Dim i, j As Integer
-        Dim strTemp As String                   'temp string value
 
-        Dim nMlb, nAnc As Integer
         Dim XMLB, YMLB As Single
 
         Lcad.LayerClear(HdlLayerGhost, 0)       'Clear Ghost layer
@@ -36,7 +34,6 @@ Partial Public Class FrmMain
             '                       Draw every step except the current one
             '-------------------------------------------------------------------------
             If i <> MemoStep Or DrawAllGhosts Then
-                BargeTemp = New DefBarge
                 BargeTemp = CopyBarge(StepList(i))              'Get data from Current Barge
                 '------------------------------------------------------------------------
                 '                                   - Draw Barge shape as defined block
@@ -64,7 +61,6 @@ Partial Public Class FrmMain
                     '                                   - Draw Tugs shape as defined block
                     '                                   - Assign different property
                     '------------------------------------------------------------------------
-                    h = 0
                     h = Lcad.BlockAddBlockRef(HdlModelMain,
                                              BargeTemp.Tugs(j).Shape.HdlBlockGhostDef,
                                              BargeTemp.Tugs(j).EastingRef,
@@ -86,7 +82,6 @@ Partial Public Class FrmMain
                         '                                   - Draw line between the tug and
                         '                                     their connections
                         '------------------------------------------------------------------------
-                        h = 0
                         h = Lcad.BlockAddLine(HdlModelMain, BargeTemp.Tugs(j).EastingRef, BargeTemp.Tugs(j).NorthingRef, BargeTemp.Tugs(j).ConnectedObject.Easting, BargeTemp.Tugs(j).ConnectedObject.Northing)
                         Lcad.EntToBottom(h)
                         Lcad.PropPutStr(h, 3013, "Ghost")
@@ -95,7 +90,6 @@ Partial Public Class FrmMain
                 Next j
                 For j = 0 To BargeTemp.Anchors.Count - 1  'Loop through the anchor list
                     If BargeTemp.Anchors(j).Connected Then
-                        h = 0
                         '------------------------------------------------------------------------
                         '                                   - Draw line between anchors and
                         '                                     their connections
@@ -121,7 +115,6 @@ Partial Public Class FrmMain
                                                              XMLB, YMLB,
                                                              0, MLB.Distance,
                                                              BargeTemp.Anchors(j).BearingTrue + 180, True)
-                                h = 0
                                 h = Lcad.BlockAddBlockRef(HdlModelMain,
                                                          HdlMLBDef,
                                                          XMLB,
@@ -294,10 +287,9 @@ Partial Public Class FrmMain
     ''' is done.
     ''' </summary>
     Public Sub RefreshSelectMode()
-        Dim Ev As New EventArgs
         For Each rad In ListSelectionMode
             If rad.Checked Then
-                OpSelect_CheckedChanged(rad, Ev)
+                OpSelect_CheckedChanged(rad, EventArgs.Empty)
                 Exit For
             End If
         Next

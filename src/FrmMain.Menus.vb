@@ -360,7 +360,6 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub MnuCopyStep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuCopyStep.Click
-        ClipboardStep = New DefBarge
         ClipboardStep = CopyBarge(Barge)
         MnuPasteStep.Enabled = True
     End Sub

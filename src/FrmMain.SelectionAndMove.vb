@@ -186,8 +186,7 @@ Partial Public Class FrmMain
         End If
         Dim myE As New CancelEventArgs
         TxtCRPHdg_Validating(sender, myE)
-        Dim MyE2 As New EventArgs
-        If Not myE.Cancel Then TxtCRPHdg_Validated(sender, MyE2)
+        If Not myE.Cancel Then TxtCRPHdg_Validated(sender, EventArgs.Empty)
 
     End Sub
 
@@ -236,8 +235,7 @@ Partial Public Class FrmMain
         End If
         Dim myE As New CancelEventArgs
         CRPCoordinates_Validating(sender, myE)
-        Dim MyE2 As New EventArgs
-        If Not myE.Cancel Then TxtCRPEasting_Validated(sender, MyE2)
+        If Not myE.Cancel Then TxtCRPEasting_Validated(sender, EventArgs.Empty)
     End Sub
 
     Private Sub TxtCRPNorthing_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtCRPNorthing.Validated
@@ -272,8 +270,7 @@ Partial Public Class FrmMain
         End If
         Dim myE As New CancelEventArgs
         CRPCoordinates_Validating(sender, myE)
-        Dim MyE2 As New EventArgs
-        If Not myE.Cancel Then TxtCRPNorthing_Validated(sender, MyE2)
+        If Not myE.Cancel Then TxtCRPNorthing_Validated(sender, EventArgs.Empty)
     End Sub
 
     Private Sub BtnMove_Click(sender As Object, e As EventArgs) Handles BtnMove.Click

@@ -104,7 +104,7 @@ Partial Public Class FrmMain
         StepList(StepInd) = CopyBarge(Barge)
         Select Case UndoSteps.Item(UndoStepIndice).Action
             Case UndoClass.CstAction.Move
-                Dim tmpBarge As New DefBarge
+                Dim tmpBarge As DefBarge
                 ' Move is undone by swapping the stored config with the step's current one, so the
                 ' same entry can be redone by the same swap.
                 tmpBarge = CopyBarge(StepList(UndoSteps.Item(UndoStepIndice).StepNumber))
@@ -176,7 +176,7 @@ Partial Public Class FrmMain
         UndoStepIndice += 1
         Select Case UndoSteps.Item(UndoStepIndice).Action
             Case UndoClass.CstAction.Move
-                Dim tmpBarge As New DefBarge
+                Dim tmpBarge As DefBarge
                 tmpBarge = CopyBarge(StepList(UndoSteps.Item(UndoStepIndice).StepNumber))
                 StepList(UndoSteps.Item(UndoStepIndice).StepNumber) = CopyBarge(UndoSteps.Item(UndoStepIndice).StepConfig)
                 UndoSteps.Item(UndoStepIndice).StepConfig = CopyBarge(tmpBarge)
@@ -237,7 +237,6 @@ Partial Public Class FrmMain
         Dim MovChild As DefBarge.cstMoveOther
         ' MoveChilds is a display mode, not step data, so it is carried across the step change.
         MovChild = Barge.MoveChilds
-        Barge = New DefBarge
         ' Barge is a copy, so edits stay out of StepList until a handler writes Barge back.
         Barge = CopyBarge(StepList.Item(Indice))
         Barge.MoveChilds = MovChild
@@ -369,7 +368,7 @@ Partial Public Class FrmMain
     ''' to either side leave the other unchanged.
     ''' </summary>
     Public Function CopyBarge(ByVal Origine As DefBarge) As DefBarge
-        Dim Barge1 As New DefBarge
+        Dim Barge1 As DefBarge
         Dim serGVIBarge As New System.Xml.Serialization.XmlSerializer(GetType(DefBarge))
         Dim monflux As New System.IO.MemoryStream        'MemoryStream necessary to avoid error "networkstream not allowing seek..."
         serGVIBarge.Serialize(monflux, Origine)

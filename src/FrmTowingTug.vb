@@ -417,9 +417,7 @@ Public Class FrmTowingTug
                 ListBoats.Item(BoatSelected).Shape.HdlBlockDefTempo = ReadShapeFile(ListBoats.Item(BoatSelected).Shape, HdlDrawBoat, BoatSelected, False)
             Else
                 ListBoats.Item(BoatSelected).Shape.ShortName = Path.GetFileNameWithoutExtension(ListBoats.Item(BoatSelected).Shape.LongName)
-                Dim ShapeShortName As String = ListBoats.Item(BoatSelected).Shape.ShortName
-                Dim ShapeLongName As String = ListBoats.Item(BoatSelected).Shape.LongName
-                ListBoats.Item(BoatSelected).Shape.HdlBlockDefTempo = DrwAddBlockFile(HdlDrawBoat, ShapeShortName, ShapeLongName, -1, HdlWndBoat)
+                ListBoats.Item(BoatSelected).Shape.HdlBlockDefTempo = DrwAddBlockFile(HdlDrawBoat, ListBoats.Item(BoatSelected).Shape.ShortName, ListBoats.Item(BoatSelected).Shape.LongName, -1, HdlWndBoat)
 
                 ListBoats.Item(BoatSelected).Shape.HdlRefTempo = BlockAddBlockRef(HdlModelBoat, ListBoats.Item(BoatSelected).Shape.HdlBlockDefTempo, 0, 0, 1, 0)
             End If
