@@ -488,7 +488,7 @@ Public Class FrmExportMultiSteps
             'Copie la Barge sur tous les autres steps
             Dim ListEntList As New List(Of Integer)
             Dim EntCode As Integer = 0
-            Dim TEditEast, TEditNorth As Single
+            Dim XMLB, YMLB As Single
             ' Step 0 is already drawn by DrawGraph. Steps 1 onward are added as extra block
             ' references and lines in the model. Every handle goes into ListEntList so these
             ' entities can be erased after the global file is saved.
@@ -526,9 +526,9 @@ Public Class FrmExportMultiSteps
                                 ' reverse of BearingTrue. For example, a bearing of 30 is laid out
                                 ' at 210. Only distances strictly between 0 and the anchor Range
                                 ' are drawn.
-                                GeoCalc.CalcP2FromP1dXdYBrg(Barge.Anchors(FAEdit).Easting, Barge.Anchors(FAEdit).Northing, TEditEast, TEditNorth, 0, Mlb.Distance, Barge.Anchors(FAEdit).BearingTrue + 180, True)
+                                GeoCalc.CalcP2FromP1dXdYBrg(Barge.Anchors(FAEdit).Easting, Barge.Anchors(FAEdit).Northing, XMLB, YMLB, 0, Mlb.Distance, Barge.Anchors(FAEdit).BearingTrue + 180, True)
                                 EntCode = Nothing
-                                EntCode = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, TEditEast, TEditNorth, 1, 0)
+                                EntCode = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, XMLB, YMLB, 1, 0)
                                 Lcad.PropPutStr(EntCode, 3013, "MLB")
                                 Lcad.PropPutFloat(EntCode, 3535, MLBSize)
                                 ListEntList.Add(EntCode)
@@ -673,7 +673,7 @@ Public Class FrmExportMultiSteps
             'Copie la Barge sur tous les autres steps
             Dim ListEntList As New List(Of Integer)
             Dim EntCode As Integer
-            Dim TEditEast, TEditNorth As Single
+            Dim XMLB, YMLB As Single
             For StepEdit = 1 To StepList.Count - 1
                 Barge = FrmMain.CopyBarge(StepList(StepEdit))
 
@@ -702,9 +702,9 @@ Public Class FrmExportMultiSteps
                         ListEntList.Add(EntCode)
                         For Each Mlb As NavObjects.DefMLB In Barge.Anchors(FAEdit).MLB
                             If Mlb.Distance > 0 And Mlb.Distance < Barge.Anchors(FAEdit).Range Then
-                                GeoCalc.CalcP2FromP1dXdYBrg(Barge.Anchors(FAEdit).Easting, Barge.Anchors(FAEdit).Northing, TEditEast, TEditNorth, 0, Mlb.Distance, Barge.Anchors(FAEdit).BearingTrue + 180, True)
+                                GeoCalc.CalcP2FromP1dXdYBrg(Barge.Anchors(FAEdit).Easting, Barge.Anchors(FAEdit).Northing, XMLB, YMLB, 0, Mlb.Distance, Barge.Anchors(FAEdit).BearingTrue + 180, True)
                                 EntCode = Nothing
-                                EntCode = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, TEditEast, TEditNorth, 1, 0)
+                                EntCode = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, XMLB, YMLB, 1, 0)
                                 Lcad.PropPutStr(EntCode, 3013, "MLB")
                                 Lcad.PropPutFloat(EntCode, 3535, MLBSize)
                                 ListEntList.Add(EntCode)

@@ -261,7 +261,7 @@ Public Class FrmLinesOptions
         LblRangeBearingSize.Font = DummyFont
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUDMLB.ValueChanged
+    Private Sub NumUDMLB_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumUDMLB.ValueChanged
         DummyFont = New Font(LblFontSample.Font.Name, 10 * NumUDMLB.Value)
         LblMLBFontSize.Font = DummyFont
     End Sub

@@ -45,10 +45,10 @@ Partial Public Class FrmMain
                 Brg.IsDirty = True
             Next
             ' Calculates new values for the Handles of anchors, tugs... for barge $Barge will become coordinates of $StepList(0)  
-            Dim oldMb = Barge.MoveChilds
+            Dim OldMoveValue = Barge.MoveChilds
             'Taking only the step modfied and not the all list
             Barge = CopyBarge(StepList(MemoStep))
-            Barge.MoveChilds = oldMb
+            Barge.MoveChilds = OldMoveValue
 
             ReadBoatShapes()
 
@@ -212,10 +212,10 @@ Partial Public Class FrmMain
             ReadStepFile(MyDoc & "\MemoFile.xml")
 
             ' Calculates new values for the Handles of anchors, tugs... for barge $Barge will become coordinates of $StepList(0)  
-            Dim oldMb = Barge.MoveChilds
+            Dim OldMoveValue = Barge.MoveChilds
             Barge = CopyBarge(StepList(0))
             Barge.IsDirty = True
-            Barge.MoveChilds = oldMb
+            Barge.MoveChilds = OldMoveValue
 
             ReadBoatShapes()
 

@@ -257,7 +257,7 @@ Partial Public Class FrmMain
         Dim Ind As Byte
         Dim Ind1 As Byte
         Dim Ind2 As Byte
-        Dim MovChld As DefBarge.cstMoveOther
+        Dim OldMoveValue As DefBarge.cstMoveOther
         Dim Anch As DefAnchor
         Dim MLBItem As DefMLB
         'Open dialog box and if user do not click on CANCEL
@@ -273,10 +273,10 @@ Partial Public Class FrmMain
             ReadStepFile(OpenStepsDial.FileName)
             ' The current move selection is saved before Barge is replaced by step 0, and put back
             ' afterwards.
-            MovChld = Barge.MoveChilds
+            OldMoveValue = Barge.MoveChilds
             Barge = CopyBarge(StepList(0))
             Barge.IsDirty = True
-            Barge.MoveChilds = MovChld
+            Barge.MoveChilds = OldMoveValue
 
             NbTowingTugs = Barge.Tugs.Count
             ReadBoatShapes()

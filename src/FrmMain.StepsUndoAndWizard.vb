@@ -234,12 +234,12 @@ Partial Public Class FrmMain
     ''' before calling.
     ''' </summary>
     Public Sub MoveToStep(ByVal Indice As Integer)
-        Dim MovChild As DefBarge.cstMoveOther
+        Dim OldMoveValue As DefBarge.cstMoveOther
         ' MoveChilds is a display mode, not step data, so it is carried across the step change.
-        MovChild = Barge.MoveChilds
+        OldMoveValue = Barge.MoveChilds
         ' Barge is a copy, so edits stay out of StepList until a handler writes Barge back.
         Barge = CopyBarge(StepList.Item(Indice))
-        Barge.MoveChilds = MovChild
+        Barge.MoveChilds = OldMoveValue
         GrpTowing.Text = String.Format("Towing steps definition - Step {0} of {1}", Indice + 1, StepList.Count)
         BtnDeleteStep.Enabled = (StepList.Count > 1)
         BtnNextStep.Enabled = (StepInd < StepList.Count - 1)
@@ -369,11 +369,11 @@ Partial Public Class FrmMain
     ''' </summary>
     Public Function CopyBarge(ByVal Origine As DefBarge) As DefBarge
         Dim Barge1 As DefBarge
-        Dim serGVIBarge As New System.Xml.Serialization.XmlSerializer(GetType(DefBarge))
+        Dim BargeSerializer As New System.Xml.Serialization.XmlSerializer(GetType(DefBarge))
         Dim monflux As New System.IO.MemoryStream        'MemoryStream necessary to avoid error "networkstream not allowing seek..."
-        serGVIBarge.Serialize(monflux, Origine)
+        BargeSerializer.Serialize(monflux, Origine)
         monflux.Position = 0
-        Barge1 = CType(serGVIBarge.Deserialize(monflux), DefBarge)
+        Barge1 = CType(BargeSerializer.Deserialize(monflux), DefBarge)
         monflux.Close()
 
         ' Anchor and tug links are rebuilt by index after deserializing, so they point into the

@@ -171,12 +171,12 @@ Public Class FrmOffsets
         Next
 
         'Save anchoring step list in memo file
-        Dim reader As TextWriter
+        Dim writer As TextWriter
         Dim serialFormatter As New XmlSerializer(GetType(List(Of DefBarge)))
         ' Overwrites the memo file with the whole step list.
-        reader = New StreamWriter(MyDoc & "\MemoFile.xml")
-        serialFormatter.Serialize(reader, StepList)
-        reader.Close()
+        writer = New StreamWriter(MyDoc & "\MemoFile.xml")
+        serialFormatter.Serialize(writer, StepList)
+        writer.Close()
 
         'Exit the form
         ' Must be set before DialogResult and Close, or FormClosing cancels the close.

@@ -206,7 +206,7 @@ Public Class FrmTowingTug
 
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
         Dim LpTug As Integer = 0
-        Dim ihm As DefTug
+        Dim NewTug As DefTug
         'Enregistrer le nb de tugs
 
         'Enregistre le nom et le shape de la barge dans la registry
@@ -271,8 +271,8 @@ Public Class FrmTowingTug
         ' keep their positions and connections.
         For LpTug = TempoBarge.Tugs.Count - 1 To 0 Step -1
             If Not ListBoats.Contains(TempoBarge.Tugs(LpTug)) Then
-                For Each BargeIHM In StepList
-                    BargeIHM.Tugs.RemoveAt(LpTug)
+                For Each StepBarge In StepList
+                    StepBarge.Tugs.RemoveAt(LpTug)
                 Next
             End If
         Next
@@ -282,7 +282,7 @@ Public Class FrmTowingTug
         If NbTowingTugs > y Then
             'il y a eu addition de tug
             For LpTug = y + 1 To NbTowingTugs
-                ihm = New DefTug With {.Heading = 0,
+                NewTug = New DefTug With {.Heading = 0,
                                        .EastingRef = StepList.Item(0).EastingRef,
                                        .NorthingRef = StepList.Item(0).NorthingRef,
                                        .Connected = False,
@@ -296,26 +296,26 @@ Public Class FrmTowingTug
                 ' A tug added with no shape file has an empty name, which GetDirectoryName refuses;
                 ' the loop below gives every tug its shape, or the blank one.
                 Try
-                    ihm.Shape.ShortName = Path.GetFileNameWithoutExtension(Me.ListBoats.Item(LpTug).shape.name)
-                    ihm.Shape.Name = Path.GetFileName(Me.ListBoats.Item(LpTug).shape.name)
-                    ihm.Shape.LongName = Me.ListBoats.Item(LpTug).shape.name
-                    ihm.Shape.PathName = Path.GetDirectoryName(Me.ListBoats.Item(LpTug).shape.longname)
+                    NewTug.Shape.ShortName = Path.GetFileNameWithoutExtension(Me.ListBoats.Item(LpTug).shape.name)
+                    NewTug.Shape.Name = Path.GetFileName(Me.ListBoats.Item(LpTug).shape.name)
+                    NewTug.Shape.LongName = Me.ListBoats.Item(LpTug).shape.name
+                    NewTug.Shape.PathName = Path.GetDirectoryName(Me.ListBoats.Item(LpTug).shape.longname)
                 Catch ex As Exception
                 End Try
 
-                For Each BargeIHM In StepList
-                    BargeIHM.Tugs.Add(ihm)
+                For Each StepBarge In StepList
+                    StepBarge.Tugs.Add(NewTug)
                 Next
             Next
 
         ElseIf NbTowingTugs < y Then
 
             'il y a effacement du dernier tug
-            For Each BargeIHM In StepList
+            For Each StepBarge In StepList
                 ' This removes from the end, for steps that still hold more tugs than the dialog
                 ' once the deleted ones are gone. For example y = 3 and NbTowingTugs = 1 drops step
                 ' tugs 1 and 2 by index; the loop below re-applies names and shapes from ListBoats.
-                BargeIHM.Tugs.RemoveRange(NbTowingTugs, y - NbTowingTugs)
+                StepBarge.Tugs.RemoveRange(NbTowingTugs, y - NbTowingTugs)
             Next
 
         End If

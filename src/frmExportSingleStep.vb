@@ -16,7 +16,7 @@ Public Class FrmExportSingleStep
         Dim PathName, FileName, PathJpg As String
         Dim Retour As MsgBoxResult
         Dim Idx As Byte = 0
-        Dim BmpTemp2 As Bitmap
+        Dim BmpTemp As Bitmap
 
         If DemoMode Then
             ' In demo mode, export is refused when the reference point lies outside this fixed
@@ -211,11 +211,11 @@ Public Class FrmExportSingleStep
             If Lcad.ViewRasterize(HdlViewMain, PathName & "\TempBmp.bmp", Xmin, Ymin, Xmax, Ymax, ExportSingle.JpgSize / (Xmax - Xmin)) > 0 Then
 
                 ' GDI+ opens the path as it is written, so it gets this system's separator.
-                BmpTemp2 = New Bitmap((PathName & "\TempBmp.bmp").Replace("\"c, Path.DirectorySeparatorChar))
-                BmpTemp2.Save(PathJpg.Replace("\"c, Path.DirectorySeparatorChar), ImageFormat.Png)
+                BmpTemp = New Bitmap((PathName & "\TempBmp.bmp").Replace("\"c, Path.DirectorySeparatorChar))
+                BmpTemp.Save(PathJpg.Replace("\"c, Path.DirectorySeparatorChar), ImageFormat.Png)
                 ' The Bitmap keeps its source file open, so it has to be disposed before the
                 ' temporary BMP can be deleted.
-                BmpTemp2.Dispose()
+                BmpTemp.Dispose()
 
                 File.Delete(PathName & "\TempBmp.bmp")
             Else
