@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 
 ''' <summary>
-''' Jobs 2 to 8: the barge boxes, the selection modes, move by range/bearing and the grids.
+''' The barge boxes, the selection modes, move by range/bearing and the grids.
 ''' </summary>
 Public Class BargeTests
 

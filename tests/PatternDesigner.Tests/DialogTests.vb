@@ -2,8 +2,8 @@ Imports System.IO
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Jobs 18 to 22 and 26 to 28: the configuration and options dialogs, the display toggles,
-''' display lines, the map view, help and exit.
+''' The configuration and options dialogs, the display toggles, display lines, the map view,
+''' help and exit.
 ''' </summary>
 Public Class DialogTests
 

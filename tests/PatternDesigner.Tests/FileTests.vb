@@ -1,8 +1,8 @@
 Imports System.IO
 
 ''' <summary>
-''' Jobs 13 to 17 (behind the licence check: each test sets DemoMode False once the program has
-''' started) and their demo refusals.
+''' Step files and exports (behind the licence check: each test sets DemoMode False once the
+''' program has started) and their demo refusals.
 ''' </summary>
 Public Class FileTests
 

@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Jobs 23 to 25: runline files, move to a Kp, the runline wizard; and the Kp/DOL rules.
+''' Runline files, move to a Kp, the runline wizard; and the Kp/DOL rules.
 ''' </summary>
 Public Class RunlineTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 9 to 12: steps, undo and redo, invert, copy and paste, new definition.
+''' Steps, undo and redo, invert, copy and paste, new definition.
 ''' </summary>
 Public Class StepTests
 
