@@ -124,24 +124,24 @@ Public Class FrmLinesOptions
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Runlines color", RunlinesColor.ToArgb)
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Runlines width", Val(RunlinesWidth))
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Ghost color", GhostColor.ToArgb)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Ghost width", (GhostWidth))
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Ghost width", GhostWidth)
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Background color", MapViewBackgroundColor.ToArgb)
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Font color", PositionFontColor.ToArgb)
         ' Only the size and name are saved; the font style is not written.
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Font size", PositionFont.Size)
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Font name", PositionFont.Name)
 
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Fixed Font size", (FixedFont.Size))
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Heading font scale factor", (FixedFont.HeadingFontScaleFactor))
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Anchor name font scale factor", (FixedFont.AnchorNameFontScaleFactor))
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Range bearing font scale factor", (FixedFont.RangeBrgFontScaleFactor))
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "MLB font scale factor", (FixedFont.MLBFontScaleFactor))
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Fixed Font size", FixedFont.Size)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Heading font scale factor", FixedFont.HeadingFontScaleFactor)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Anchor name font scale factor", FixedFont.AnchorNameFontScaleFactor)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Range bearing font scale factor", FixedFont.RangeBrgFontScaleFactor)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "MLB font scale factor", FixedFont.MLBFontScaleFactor)
 
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Confirm move", (ConfirmMove))
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Confirm move by specific range/bearing", (CheckMoveSpecificRangeBearing))
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Confirm move to specific Kp", (CheckMoveSpecificKp))
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Confirm move", ConfirmMove)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Confirm move by specific range/bearing", CheckMoveSpecificRangeBearing)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "Confirm move to specific Kp", CheckMoveSpecificKp)
 
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "MLB Radius", (MLBSize))
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Options", "MLB Radius", MLBSize)
 
         ' The form is disposed here, so each opening needs a new instance.
         Me.Close()

@@ -522,8 +522,7 @@ Partial Public Class FrmMain
 
         Lcad.PropPutInt(HdlLayerAnchorLine, 1132, AnchorLineWidth)
         Lcad.PropPutInt(HdlLayerTugLine, 1132, TugLineWidth)
-        ' CInt rounds half to even, so a runline width of 2.5 becomes 2 and 3.5 becomes 4.
-        Lcad.PropPutInt(HdlLayerRunline, 1132, CInt(RunlinesWidth))
+        Lcad.PropPutInt(HdlLayerRunline, 1132, RunlinesWidth)
         Lcad.PropPutInt(HdlLayerGhost, 1132, GhostWidth)
 
         'maj font, line, ...attrib
