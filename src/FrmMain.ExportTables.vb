@@ -175,8 +175,8 @@ Partial Public Class FrmMain
             Case Is > 4
                 MlbRowNo = 10
                 ' Two lines at two thirds and one third of the row height.
-                MlbSpace1 = 0.6666667
-                MlbSpace2 = 0.33333334
+                MlbSpace1 = 2 / 3
+                MlbSpace2 = 1 / 3
                 MlbSpace3 = 0
                 MlbSpace4 = 0
             Case Else

@@ -421,7 +421,7 @@ Partial Public Class FrmMain
                         SelectRunlineToolStripMenuItem.DropDownItems.Clear()
 
                         If Runlines.Count > 1 Then
-                            MsgBox(String.Format("Runline file is loaded. This file contains {0} runlines. First runline {1} has been selected." & Chr(13) & Chr(10) &
+                            MsgBox(String.Format("Runline file is loaded. This file contains {0} runlines. First runline {1} has been selected." & vbCrLf &
                                                  "To select another runline, click on Runlines menu then on 'Select runline'", Runlines.Count, Runlines(0).RlnName),
                                 MsgBoxStyle.Information, "Runline loaded")
                             For Each ItemM In Runlines
