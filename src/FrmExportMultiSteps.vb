@@ -397,7 +397,7 @@ Public Class FrmExportMultiSteps
         End If
 
         ' Entities on the "Hidden" layer get property 3026 set to True and are recorded in
-        ' TempoDeleted, so the same property can be set back to 0 once the DWG exports are done.
+        ' TempoDeleted, so the same property can be set back to False once the DWG exports are done.
         ' The first entity is handled before the Do loop because the loop fetches the next handle
         ' first. The loop stops once that handle is 0.
         If ChkExportDWG.Checked = True Or ChkExportDWGAllSteps.Checked = True Then
@@ -423,7 +423,7 @@ Public Class FrmExportMultiSteps
             ProgressBarTask.Maximum = StepList.Count
             ProgressBarTask.Location = New System.Drawing.Point(325, 188)
             ProgressBarTask.Value = 0
-            ' Display lines get 3026 set to True before the per-step saves and back to 0 after
+            ' Display lines get 3026 set to True before the per-step saves and back to False after
             ' them, so the choice affects only the saved files.
             If ExportMulti.IncludeDisplayInDwgPerStep = False Then
                 For Each LineToRemove As GraphObjectFromFile In DisplayLines
@@ -440,7 +440,7 @@ Public Class FrmExportMultiSteps
             Next
             If ExportMulti.IncludeDisplayInDwgPerStep = False Then
                 For Each LineToRemove As GraphObjectFromFile In DisplayLines
-                    Lcad.PropPutBool(LineToRemove.HdlRef, 3026, 0)
+                    Lcad.PropPutBool(LineToRemove.HdlRef, 3026, False)
                 Next
             End If
             PicDwgStepByStep.Visible = True
@@ -463,7 +463,7 @@ Public Class FrmExportMultiSteps
             'Masque les objets du graph de la barge qui seront recréés sur step différent de step 0
             Lcad.PropPutBool(Barge.HdlCoordE, 3026, True)
             ' These coordinate and text entities of step 0 get 3026 set to True. They are set back
-            ' to 0 after the save.
+            ' to False after the save.
             Lcad.PropPutBool(Barge.HdlCoordN, 3026, True)
             Lcad.PropPutBool(Barge.HdlFTCoord, 3026, True)
             Lcad.PropPutBool(Barge.HdlFTHdg, 3026, True)
@@ -544,27 +544,27 @@ Public Class FrmExportMultiSteps
 
             If ExportMulti.IncludeDisplayInDwgGlobal = 0 Then
                 For Each LineToRemove As GraphObjectFromFile In DisplayLines
-                    Lcad.PropPutBool(LineToRemove.HdlRef, 3026, 0)
+                    Lcad.PropPutBool(LineToRemove.HdlRef, 3026, False)
                 Next
             End If
-            Lcad.PropPutBool(Barge.HdlCoordE, 3026, 0)
-            Lcad.PropPutBool(Barge.HdlCoordN, 3026, 0)
-            Lcad.PropPutBool(Barge.HdlFTCoord, 3026, 0)
-            Lcad.PropPutBool(Barge.HdlFTHdg, 3026, 0)
+            Lcad.PropPutBool(Barge.HdlCoordE, 3026, False)
+            Lcad.PropPutBool(Barge.HdlCoordN, 3026, False)
+            Lcad.PropPutBool(Barge.HdlFTCoord, 3026, False)
+            Lcad.PropPutBool(Barge.HdlFTHdg, 3026, False)
             For Each Tug As NavObjects.DefTug In Barge.Tugs
-                Lcad.PropPutBool(Tug.HdlCoordE, 3026, 0)
-                Lcad.PropPutBool(Tug.HdlCoordN, 3026, 0)
-                Lcad.PropPutBool(Tug.HdlFTCoord, 3026, 0)
-                Lcad.PropPutBool(Tug.HdlInfoLine, 3026, 0)
+                Lcad.PropPutBool(Tug.HdlCoordE, 3026, False)
+                Lcad.PropPutBool(Tug.HdlCoordN, 3026, False)
+                Lcad.PropPutBool(Tug.HdlFTCoord, 3026, False)
+                Lcad.PropPutBool(Tug.HdlInfoLine, 3026, False)
             Next
             For Each Anchor As NavObjects.DefAnchor In Barge.Anchors
-                Lcad.PropPutBool(Anchor.HdlCoordE, 3026, 0)
-                Lcad.PropPutBool(Anchor.HdlCoordN, 3026, 0)
-                Lcad.PropPutBool(Anchor.HdlFTCoord, 3026, 0)
-                Lcad.PropPutBool(Anchor.HdlFTInfoLine, 3026, 0)
-                Lcad.PropPutBool(Anchor.HdlFTName, 3026, 0)
+                Lcad.PropPutBool(Anchor.HdlCoordE, 3026, False)
+                Lcad.PropPutBool(Anchor.HdlCoordN, 3026, False)
+                Lcad.PropPutBool(Anchor.HdlFTCoord, 3026, False)
+                Lcad.PropPutBool(Anchor.HdlFTInfoLine, 3026, False)
+                Lcad.PropPutBool(Anchor.HdlFTName, 3026, False)
                 For Each TextRange As NavObjects.DefMLB In Anchor.MLB
-                    Lcad.PropPutBool(TextRange.HdlFTRange, 3026, 0)
+                    Lcad.PropPutBool(TextRange.HdlFTRange, 3026, False)
                 Next
             Next
             Lcad.DrwRegenViews(HdlDrawMain, 0)
@@ -578,10 +578,10 @@ Public Class FrmExportMultiSteps
             Next
         End If
 
-        ' This sets 3026 back to 0 on the Hidden-layer entities collected above. It must run after
+        ' This sets 3026 back to False on the Hidden-layer entities collected above. It must run after
         ' both DWG exports and before the PNG exports redraw the model.
         For Each RestoreEnt As Integer In TempoDeleted
-            Lcad.PropPutBool(RestoreEnt, 3026, 0)
+            Lcad.PropPutBool(RestoreEnt, 3026, False)
         Next
         ' The block table is purged after the DWG work, whether or not a global DWG was made.
         Lcad.BlockPurge(HdlModelMain)
@@ -748,24 +748,24 @@ Public Class FrmExportMultiSteps
             Else
                 MsgBox("Picture was not exported, try to export it using a smaller size", MsgBoxStyle.Critical, "Image export failed")
             End If
-            Lcad.PropPutBool(Barge.HdlCoordE, 3026, 0)
-            Lcad.PropPutBool(Barge.HdlCoordN, 3026, 0)
-            Lcad.PropPutBool(Barge.HdlFTCoord, 3026, 0)
-            Lcad.PropPutBool(Barge.HdlFTHdg, 3026, 0)
+            Lcad.PropPutBool(Barge.HdlCoordE, 3026, False)
+            Lcad.PropPutBool(Barge.HdlCoordN, 3026, False)
+            Lcad.PropPutBool(Barge.HdlFTCoord, 3026, False)
+            Lcad.PropPutBool(Barge.HdlFTHdg, 3026, False)
             For Each Tug As NavObjects.DefTug In Barge.Tugs
-                Lcad.PropPutBool(Tug.HdlCoordE, 3026, 0)
-                Lcad.PropPutBool(Tug.HdlCoordN, 3026, 0)
-                Lcad.PropPutBool(Tug.HdlFTCoord, 3026, 0)
-                Lcad.PropPutBool(Tug.HdlInfoLine, 3026, 0)
+                Lcad.PropPutBool(Tug.HdlCoordE, 3026, False)
+                Lcad.PropPutBool(Tug.HdlCoordN, 3026, False)
+                Lcad.PropPutBool(Tug.HdlFTCoord, 3026, False)
+                Lcad.PropPutBool(Tug.HdlInfoLine, 3026, False)
             Next
             For Each Anchor As NavObjects.DefAnchor In Barge.Anchors
-                Lcad.PropPutBool(Anchor.HdlCoordE, 3026, 0)
-                Lcad.PropPutBool(Anchor.HdlCoordN, 3026, 0)
-                Lcad.PropPutBool(Anchor.HdlFTCoord, 3026, 0)
-                Lcad.PropPutBool(Anchor.HdlFTInfoLine, 3026, 0)
-                Lcad.PropPutBool(Anchor.HdlFTName, 3026, 0)
+                Lcad.PropPutBool(Anchor.HdlCoordE, 3026, False)
+                Lcad.PropPutBool(Anchor.HdlCoordN, 3026, False)
+                Lcad.PropPutBool(Anchor.HdlFTCoord, 3026, False)
+                Lcad.PropPutBool(Anchor.HdlFTInfoLine, 3026, False)
+                Lcad.PropPutBool(Anchor.HdlFTName, 3026, False)
                 For Each TextRange As NavObjects.DefMLB In Anchor.MLB
-                    Lcad.PropPutBool(TextRange.HdlFTRange, 3026, 0)
+                    Lcad.PropPutBool(TextRange.HdlFTRange, 3026, False)
                 Next
             Next
 

@@ -40,8 +40,8 @@ Partial Public Class FrmMain
     Private Sub CreateHandles_Anchors_MLB_Tugs_Cursor()
 
 
-        LCad.PropPutBool(HdlViewMain, 1381, 0)
-        LCad.PropPutBool(HdlDrawMain, 435, -1)
+        LCad.PropPutBool(HdlViewMain, 1381, False)
+        LCad.PropPutBool(HdlDrawMain, 435, True)
         LCad.PropPutInt(HdlDrawMain, 434, 7)
 
         MidCursorX = Barge.EastingRef

@@ -50,8 +50,8 @@ Public Class FrmTowingTug
             TabCtrlBoat.TabPages(lp).Text = "Tug" & lp
         Next
 
-        PropPutBool(HdlViewBoat, 1381, 0)
-        PropPutBool(HdlDrawBoat, 435, -1)
+        PropPutBool(HdlViewBoat, 1381, False)
+        PropPutBool(HdlDrawBoat, 435, True)
         PropPutInt(HdlDrawBoat, 434, 7)
         PropPutInt(HdlDrawBoat, 414, RGB(212, 240, 240))
 
@@ -131,8 +131,8 @@ Public Class FrmTowingTug
         HdlModelBoat = PropGetHandle(HdlDrawBoat, 539)
         HdlViewBoat = PropGetHandle(HdlDrawBoat, 517)
 
-        PropPutBool(HdlViewBoat, 1381, 0)
-        PropPutBool(HdlDrawBoat, 435, -1)
+        PropPutBool(HdlViewBoat, 1381, False)
+        PropPutBool(HdlDrawBoat, 435, True)
         PropPutInt(HdlDrawBoat, 434, 7)
         PropPutInt(HdlDrawBoat, 414, RGB(212, 240, 240))
 

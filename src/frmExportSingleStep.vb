@@ -13,7 +13,7 @@ Public Class FrmExportSingleStep
 
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
 
-        Dim PathName, FileName, PathJpg As String
+        Dim PathName, FileName, ExportPath As String
         Dim Retour As MsgBoxResult
         Dim Idx As Byte = 0
         Dim BmpTemp As Bitmap
@@ -74,19 +74,19 @@ Public Class FrmExportSingleStep
         'Export WPT
         If ChkExportWpt.Checked Then
 
-            PathJpg = FileName & ".wpt"
+            ExportPath = FileName & ".wpt"
 
-            If File.Exists(PathJpg) = True Then
+            If File.Exists(ExportPath) = True Then
                 Retour = MsgBox(TxtGenericFileName.Text & ".wpt already exists. Do you want to overwrite it ?" & vbNewLine & _
                             "Click Yes to overwrite" & vbNewLine & _
                             "Click No to add date and time to filename", _
                     MsgBoxStyle.Critical + MsgBoxStyle.YesNoCancel, "File already exists")
                 If Retour = MsgBoxResult.Yes Then
-                    File.Delete(PathJpg)
+                    File.Delete(ExportPath)
                 ElseIf Retour = MsgBoxResult.No Then
                     ' Choosing No keeps the generic name and adds 14 digits (year, month, day,
                     ' hour, minute, second) just before the extension.
-                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.wpt", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
+                    ExportPath = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.wpt", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
                 Else
                     ' Cancel leaves the whole handler, so none of the later exports run and the
                     ' dialog stays open.
@@ -98,7 +98,7 @@ Public Class FrmExportSingleStep
             Dim ExportStream As System.IO.StreamWriter
             ExportAnchor = ""
             ' The waypoint file is written as ASCII and replaces any existing content.
-            ExportStream = My.Computer.FileSystem.OpenTextFileWriter(PathJpg, False, System.Text.Encoding.ASCII)
+            ExportStream = My.Computer.FileSystem.OpenTextFileWriter(ExportPath, False, System.Text.Encoding.ASCII)
 
             If RadioBtnAnchorsAndCRP.Checked Then
                 ' The CRP is written with two decimals. Anchors below are rounded to whole units.
@@ -119,17 +119,17 @@ Public Class FrmExportSingleStep
 
         'DWG
         If ChkExportDWG.Checked Then
-            PathJpg = FileName & ".dwg"
+            ExportPath = FileName & ".dwg"
 
-            If File.Exists(PathJpg) = True Then
+            If File.Exists(ExportPath) = True Then
                 Retour = MsgBox(TxtGenericFileName.Text & ".dwg already exists. Do you want to overwrite it ?" & vbNewLine & _
                                     "Click Yes to overwrite" & vbNewLine & _
                                     "Click No to add date and time to filename", _
                                     MsgBoxStyle.Critical + MsgBoxStyle.YesNoCancel, "File already exists")
                 If Retour = MsgBoxResult.Yes Then
-                    File.Delete(PathJpg)
+                    File.Delete(ExportPath)
                 ElseIf Retour = MsgBoxResult.No Then
-                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.dwg", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
+                    ExportPath = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.dwg", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
                 Else
                     ' Cancel leaves before any entity is changed.
                     Exit Sub
@@ -163,13 +163,13 @@ Public Class FrmExportSingleStep
                 For Each Displayline In DisplayLines
                     Lcad.PropPutBool(Displayline.HdlRef, 3026, True)
                 Next
-                Lcad.DrwSave(HdlDrawMain, PathJpg, 0, 0)
+                Lcad.DrwSave(HdlDrawMain, ExportPath, 0, 0)
                 For Each Displayline In DisplayLines
                     Lcad.PropPutBool(Displayline.HdlRef, 3026, False)
                 Next
 
             Else
-                Lcad.DrwSave(HdlDrawMain, PathJpg, 0, 0)
+                Lcad.DrwSave(HdlDrawMain, ExportPath, 0, 0)
             End If
             ' This reset must come after both DrwSave branches, because the recorded entities stay
             ' changed until then.
@@ -181,17 +181,17 @@ Public Class FrmExportSingleStep
 
         'Export image
         If ChkExportIMG.Checked Then
-            PathJpg = FileName & ".png"
+            ExportPath = FileName & ".png"
 
-            If File.Exists(PathJpg) = True Then
+            If File.Exists(ExportPath) = True Then
                 Retour = MsgBox(TxtGenericFileName.Text & ".png already exists. Do you want to overwrite it ?" & vbNewLine & _
                         "Click Yes to overwrite" & vbNewLine & _
                         "Click No to add date and time to filename", _
                 MsgBoxStyle.Critical + MsgBoxStyle.YesNoCancel, "File already exists")
                 If Retour = MsgBoxResult.Yes Then
-                    File.Delete(PathJpg)
+                    File.Delete(ExportPath)
                 ElseIf Retour = MsgBoxResult.No Then
-                    PathJpg = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.png", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
+                    ExportPath = FileName & String.Format("{0:D4}{1:D2}{2:D2}{3:D2}{4:D2}{5:D2}.png", Year(Now), Month(Now), Now.Day, Hour(Now), Minute(Now), Second(Now))
                 Else
                     Exit Sub
                 End If
@@ -212,7 +212,7 @@ Public Class FrmExportSingleStep
 
                 ' GDI+ opens the path as it is written, so it gets this system's separator.
                 BmpTemp = New Bitmap((PathName & "\TempBmp.bmp").Replace("\"c, Path.DirectorySeparatorChar))
-                BmpTemp.Save(PathJpg.Replace("\"c, Path.DirectorySeparatorChar), ImageFormat.Png)
+                BmpTemp.Save(ExportPath.Replace("\"c, Path.DirectorySeparatorChar), ImageFormat.Png)
                 ' The Bitmap keeps its source file open, so it has to be disposed before the
                 ' temporary BMP can be deleted.
                 BmpTemp.Dispose()
