@@ -502,12 +502,10 @@ Public Class FrmExportMultiSteps
                 ListEntList.Add(EntCode)
                 'Copie les tugs et ligne
                 For TugEdit = 0 To Barge.Tugs.Count - 1
-                    EntCode = Nothing
                     EntCode = Lcad.BlockAddBlockRef(HdlModelMain, Barge.Tugs(TugEdit).Shape.HdlBlockDef, Barge.Tugs(TugEdit).EastingRef, Barge.Tugs(TugEdit).NorthingRef, 1.0, Barge.Tugs(TugEdit).HeadingCad)
                     Lcad.PropPutStr(EntCode, 3013, "Boats")
                     ListEntList.Add(EntCode)
                     If Barge.Tugs(TugEdit).Connected = True Then
-                        EntCode = Nothing
                         EntCode = Lcad.BlockAddLine(HdlModelMain, Barge.Tugs(TugEdit).EastingRef, Barge.Tugs(TugEdit).NorthingRef, Barge.Tugs(TugEdit).ConnectedObject.Easting, Barge.Tugs(TugEdit).ConnectedObject.Northing)
                         Lcad.PropPutStr(EntCode, 3013, "TugLines")
                         ListEntList.Add(EntCode)
@@ -516,7 +514,6 @@ Public Class FrmExportMultiSteps
                 'copie les ligne d'ancres
                 For FAEdit = 0 To Barge.Anchors.Count - 1
                     If Barge.Anchors(FAEdit).Connected = True Then
-                        EntCode = Nothing
                         EntCode = Lcad.BlockAddLine(HdlModelMain, Barge.Anchors(FAEdit).Easting, Barge.Anchors(FAEdit).Northing, Barge.Anchors(FAEdit).ConnectedObject.Easting, Barge.Anchors(FAEdit).ConnectedObject.Northing)
                         Lcad.PropPutStr(EntCode, 3013, "AnchorLines")
                         ListEntList.Add(EntCode)
@@ -527,7 +524,6 @@ Public Class FrmExportMultiSteps
                                 ' at 210. Only distances strictly between 0 and the anchor Range
                                 ' are drawn.
                                 GeoCalc.CalcP2FromP1dXdYBrg(Barge.Anchors(FAEdit).Easting, Barge.Anchors(FAEdit).Northing, XMLB, YMLB, 0, Mlb.Distance, Barge.Anchors(FAEdit).BearingTrue + 180, True)
-                                EntCode = Nothing
                                 EntCode = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, XMLB, YMLB, 1, 0)
                                 Lcad.PropPutStr(EntCode, 3013, "MLB")
                                 Lcad.PropPutFloat(EntCode, 3535, MLBSize)
@@ -682,12 +678,10 @@ Public Class FrmExportMultiSteps
                 ListEntList.Add(EntCode)
                 'Copie les tugs et ligne
                 For TugEdit = 0 To Barge.Tugs.Count - 1
-                    EntCode = Nothing
                     EntCode = Lcad.BlockAddBlockRef(HdlModelMain, Barge.Tugs(TugEdit).Shape.HdlBlockDef, Barge.Tugs(TugEdit).EastingRef, Barge.Tugs(TugEdit).NorthingRef, 1.0, Barge.Tugs(TugEdit).HeadingCad)
                     Lcad.PropPutStr(EntCode, 3013, "Boats")
                     ListEntList.Add(EntCode)
                     If Barge.Tugs(TugEdit).Connected = True Then
-                        EntCode = Nothing
                         EntCode = Lcad.BlockAddLine(HdlModelMain, Barge.Tugs(TugEdit).EastingRef, Barge.Tugs(TugEdit).NorthingRef, Barge.Tugs(TugEdit).ConnectedObject.Easting, Barge.Tugs(TugEdit).ConnectedObject.Northing)
                         Lcad.PropPutStr(EntCode, 3013, "TugLines")
                         ListEntList.Add(EntCode)
@@ -696,14 +690,12 @@ Public Class FrmExportMultiSteps
                 'copie les ligne d'ancres
                 For FAEdit = 0 To Barge.Anchors.Count - 1
                     If Barge.Anchors(FAEdit).Connected = True Then
-                        EntCode = Nothing
                         EntCode = Lcad.BlockAddLine(HdlModelMain, Barge.Anchors(FAEdit).Easting, Barge.Anchors(FAEdit).Northing, Barge.Anchors(FAEdit).ConnectedObject.Easting, Barge.Anchors(FAEdit).ConnectedObject.Northing)
                         Lcad.PropPutStr(EntCode, 3013, "AnchorLines")
                         ListEntList.Add(EntCode)
                         For Each Mlb As NavObjects.DefMLB In Barge.Anchors(FAEdit).MLB
                             If Mlb.Distance > 0 And Mlb.Distance < Barge.Anchors(FAEdit).Range Then
                                 GeoCalc.CalcP2FromP1dXdYBrg(Barge.Anchors(FAEdit).Easting, Barge.Anchors(FAEdit).Northing, XMLB, YMLB, 0, Mlb.Distance, Barge.Anchors(FAEdit).BearingTrue + 180, True)
-                                EntCode = Nothing
                                 EntCode = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, XMLB, YMLB, 1, 0)
                                 Lcad.PropPutStr(EntCode, 3013, "MLB")
                                 Lcad.PropPutFloat(EntCode, 3535, MLBSize)
