@@ -7,29 +7,6 @@ Imports NavObjects
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Declarations"
-
-#Region "Cad Handles"
-
-
-#End Region
-
-#Region "Bindings"
-
-
-#End Region
-
-#End Region
-
-#Region "MLB Variables"
-
-#End Region
-
-#Region "Controls"
-
-#End Region
-
-
 #Region "Functions & Subs"
 
     ''' <summary>
@@ -40,84 +17,84 @@ Partial Public Class FrmMain
     Private Sub CreateHandles_Anchors_MLB_Tugs_Cursor()
 
 
-        LCad.PropPutBool(HdlViewMain, 1381, False)
-        LCad.PropPutBool(HdlDrawMain, 435, True)
-        LCad.PropPutInt(HdlDrawMain, 434, 7)
+        Lcad.PropPutBool(HdlViewMain, 1381, False)
+        Lcad.PropPutBool(HdlDrawMain, 435, True)
+        Lcad.PropPutInt(HdlDrawMain, 434, 7)
 
         MidCursorX = Barge.EastingRef
         MidCursorY = Barge.NorthingRef
 
         'Create Cursor linked to the mouse location
 
-        HdlCursorArc = LCad.BlockAddCircle(HdlModelMain, MidCursorX, MidCursorY, 0, 0)
-        HdlCursorLine = LCad.BlockAddLine(HdlModelMain, MidCursorX, MidCursorY, MidCursorX, MidCursorY)
+        HdlCursorArc = Lcad.BlockAddCircle(HdlModelMain, MidCursorX, MidCursorY, 0, 0)
+        HdlCursorLine = Lcad.BlockAddLine(HdlModelMain, MidCursorX, MidCursorY, MidCursorX, MidCursorY)
 
         MidCursorX = Barge.EastingRef
         MidCursorY = Barge.NorthingRef
 
-        HdlCursorText = LCad.BlockAddTextWin2(HdlModelMain, "0.0m - 0", MidCursorX, MidCursorY, 1, -15, 0, 0, 0)
-        LCad.PropPutStr(HdlCursorText, 3013, "Hidden")
-        LCad.PropPutStr(HdlCursorArc, 3013, "Hidden")
-        LCad.PropPutStr(HdlCursorLine, 3013, "Hidden")
+        HdlCursorText = Lcad.BlockAddTextWin2(HdlModelMain, "0.0m - 0", MidCursorX, MidCursorY, 1, -15, 0, 0, 0)
+        Lcad.PropPutStr(HdlCursorText, 3013, "Hidden")
+        Lcad.PropPutStr(HdlCursorArc, 3013, "Hidden")
+        Lcad.PropPutStr(HdlCursorLine, 3013, "Hidden")
 
 
         'Create Graphs of Anchors
         For Each Anch In Barge.Anchors
 
-            LCad.BlockPurge(HdlModelMain)
+            Lcad.BlockPurge(HdlModelMain)
 
-            Anch.HdlCoordE = LCad.BlockAddTextWin2(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1, -10, 0, 0, 0)
-            Anch.HdlCoordN = LCad.BlockAddTextWin2(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1, -10, 0, 0, 0)
-            Anch.HdlInfoLine = LCad.BlockAddTextWin2(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1, -10, 0, 0, 0)
-            Anch.HdlFTInfoLine = LCad.BlockAddMText(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1000, 1,
+            Anch.HdlCoordE = Lcad.BlockAddTextWin2(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1, -10, 0, 0, 0)
+            Anch.HdlCoordN = Lcad.BlockAddTextWin2(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1, -10, 0, 0, 0)
+            Anch.HdlInfoLine = Lcad.BlockAddTextWin2(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1, -10, 0, 0, 0)
+            Anch.HdlFTInfoLine = Lcad.BlockAddMText(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1000, 1,
                                                    0, FixedFont.Size, 1)
-            Anch.HdlFTCoord = LCad.BlockAddMText(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1000, 0,
+            Anch.HdlFTCoord = Lcad.BlockAddMText(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1000, 0,
                                       0, FixedFont.Size, 1)
-            Anch.HdlFTName = LCad.BlockAddMText(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1000, 2,
+            Anch.HdlFTName = Lcad.BlockAddMText(HdlModelMain, " ", Anch.Easting, Anch.Northing, 1000, 2,
                                       0, FixedFont.Size, 1)
 
-            LCad.PropPutStr(Anch.HdlCoordE, 3013, "Coordinates")
-            LCad.PropPutStr(Anch.HdlCoordN, 3013, "Coordinates")
-            LCad.PropPutStr(Anch.HdlInfoLine, 3013, "Coordinates")
-            LCad.PropPutStr(Anch.HdlFTCoord, 3013, "Coordinates")
-            LCad.PropPutStr(Anch.HdlFTName, 3013, "Coordinates")
-            LCad.PropPutStr(Anch.HdlFTInfoLine, 3013, "Coordinates")
+            Lcad.PropPutStr(Anch.HdlCoordE, 3013, "Coordinates")
+            Lcad.PropPutStr(Anch.HdlCoordN, 3013, "Coordinates")
+            Lcad.PropPutStr(Anch.HdlInfoLine, 3013, "Coordinates")
+            Lcad.PropPutStr(Anch.HdlFTCoord, 3013, "Coordinates")
+            Lcad.PropPutStr(Anch.HdlFTName, 3013, "Coordinates")
+            Lcad.PropPutStr(Anch.HdlFTInfoLine, 3013, "Coordinates")
 
         Next
 
         'Create Graph of Tugs
         For Each Tug In Barge.Tugs
 
-            Tug.HdlCoordE = LCad.BlockAddTextWin2(HdlModelMain, " ", Tug.EastingRef, Tug.NorthingRef, 1, -10, 0, 0, 0)
-            Tug.HdlCoordN = LCad.BlockAddTextWin2(HdlModelMain, " ", Tug.EastingRef, Tug.NorthingRef, 1, -10, 0, 0, 0)
-            Tug.HdlFTCoord = LCad.BlockAddMText(HdlModelMain, " ", Tug.EastingRef, Tug.NorthingRef, 1000, 2,
+            Tug.HdlCoordE = Lcad.BlockAddTextWin2(HdlModelMain, " ", Tug.EastingRef, Tug.NorthingRef, 1, -10, 0, 0, 0)
+            Tug.HdlCoordN = Lcad.BlockAddTextWin2(HdlModelMain, " ", Tug.EastingRef, Tug.NorthingRef, 1, -10, 0, 0, 0)
+            Tug.HdlFTCoord = Lcad.BlockAddMText(HdlModelMain, " ", Tug.EastingRef, Tug.NorthingRef, 1000, 2,
                                                    0, FixedFont.Size, 1)
-            Tug.HdlFTName = LCad.BlockAddMText(HdlModelMain, " ", Tug.EastingRef, Tug.NorthingRef, 1000, 2,
+            Tug.HdlFTName = Lcad.BlockAddMText(HdlModelMain, " ", Tug.EastingRef, Tug.NorthingRef, 1000, 2,
                                               0, FixedFont.Size, 1)
 
-            LCad.PropPutStr(Tug.HdlCoordE, 3013, "Coordinates")
-            LCad.PropPutStr(Tug.HdlCoordN, 3013, "Coordinates")
-            LCad.PropPutStr(Tug.HdlFTCoord, 3013, "Coordinates")
-            LCad.PropPutStr(Tug.HdlFTName, 3013, "Coordinates")
+            Lcad.PropPutStr(Tug.HdlCoordE, 3013, "Coordinates")
+            Lcad.PropPutStr(Tug.HdlCoordN, 3013, "Coordinates")
+            Lcad.PropPutStr(Tug.HdlFTCoord, 3013, "Coordinates")
+            Lcad.PropPutStr(Tug.HdlFTName, 3013, "Coordinates")
 
         Next
 
         'Create Barge
 
-        Barge.HdlCoordE = LCad.BlockAddTextWin2(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1, -10, 0, 0, 0)
-        Barge.HdlCoordN = LCad.BlockAddTextWin2(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1, -10, 0, 0, 0)
-        Barge.HdlFTCoord = LCad.BlockAddMText(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1000, 2,
+        Barge.HdlCoordE = Lcad.BlockAddTextWin2(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1, -10, 0, 0, 0)
+        Barge.HdlCoordN = Lcad.BlockAddTextWin2(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1, -10, 0, 0, 0)
+        Barge.HdlFTCoord = Lcad.BlockAddMText(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1000, 2,
                                           0, FixedFont.Size, 1)
-        Barge.HdlFTHdg = LCad.BlockAddMText(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1000, 2,
+        Barge.HdlFTHdg = Lcad.BlockAddMText(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1000, 2,
                                          0, FixedFont.Size, 1)
-        Barge.HdlFTName = LCad.BlockAddMText(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1000, 2,
+        Barge.HdlFTName = Lcad.BlockAddMText(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1000, 2,
                                           0, FixedFont.Size, 1)
 
-        LCad.PropPutStr(Barge.HdlCoordE, 3013, "Coordinates")
-        LCad.PropPutStr(Barge.HdlCoordN, 3013, "Coordinates")
-        LCad.PropPutStr(Barge.HdlFTCoord, 3013, "Coordinates")
-        LCad.PropPutStr(Barge.HdlFTHdg, 3013, "Coordinates")
-        LCad.PropPutStr(Barge.HdlFTName, 3013, "Coordinates")
+        Lcad.PropPutStr(Barge.HdlCoordE, 3013, "Coordinates")
+        Lcad.PropPutStr(Barge.HdlCoordN, 3013, "Coordinates")
+        Lcad.PropPutStr(Barge.HdlFTCoord, 3013, "Coordinates")
+        Lcad.PropPutStr(Barge.HdlFTHdg, 3013, "Coordinates")
+        Lcad.PropPutStr(Barge.HdlFTName, 3013, "Coordinates")
 
         ' The tug selection options are available only when at least one towing tug exists.
         OpSelectTug.Enabled = NbTowingTugs > 0
@@ -126,34 +103,34 @@ Partial Public Class FrmMain
 
         'Create Shape Boat...........................................................................................
 
-        Barge.Shape.HdlRef = LCad.BlockAddBlockRef(HdlModelMain, Barge.Shape.HdlBlockDef, Barge.EastingRef, Barge.NorthingRef, 1, Barge.HeadingCad)
-        LCad.PropPutStr(Barge.Shape.HdlRef, 3013, "Boats")
+        Barge.Shape.HdlRef = Lcad.BlockAddBlockRef(HdlModelMain, Barge.Shape.HdlBlockDef, Barge.EastingRef, Barge.NorthingRef, 1, Barge.HeadingCad)
+        Lcad.PropPutStr(Barge.Shape.HdlRef, 3013, "Boats")
 
         For Each Anchor As DefAnchor In Barge.Anchors
 
             ' An anchor that is not connected gets a zero-length line at its own position, so
             ' HdlLine is set for every anchor.
             If Anchor.Connected Then
-                Anchor.HdlLine = LCad.BlockAddLine(HdlModelMain, Anchor.ConnectedObject.Easting, Anchor.ConnectedObject.Northing, Anchor.Easting, Anchor.Northing)
+                Anchor.HdlLine = Lcad.BlockAddLine(HdlModelMain, Anchor.ConnectedObject.Easting, Anchor.ConnectedObject.Northing, Anchor.Easting, Anchor.Northing)
             Else
-                Anchor.HdlLine = LCad.BlockAddLine(HdlModelMain, Anchor.Easting, Anchor.Northing, Anchor.Easting, Anchor.Northing)
+                Anchor.HdlLine = Lcad.BlockAddLine(HdlModelMain, Anchor.Easting, Anchor.Northing, Anchor.Easting, Anchor.Northing)
             End If
 
-            LCad.PropPutStr(Anchor.HdlLine, 3013, "AnchorLines")
+            Lcad.PropPutStr(Anchor.HdlLine, 3013, "AnchorLines")
 
-            Anchor.HdlCircle = LCad.BlockAddCircle(HdlModelMain, Anchor.Easting, Anchor.Northing, 10, 0)
-            LCad.PropPutStr(Anchor.HdlCircle, 3013, "AnchorLines")
+            Anchor.HdlCircle = Lcad.BlockAddCircle(HdlModelMain, Anchor.Easting, Anchor.Northing, 10, 0)
+            Lcad.PropPutStr(Anchor.HdlCircle, 3013, "AnchorLines")
 
 
             For Each MLB In Anchor.MLB
 
                 ' MLB blocks are placed at the barge reference with zero rotation; they are
                 ' not given their own positions here.
-                MLB.Hdl = LCad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, Barge.EastingRef, Barge.NorthingRef, 1, 0)
-                MLB.HdlFTRange = LCad.BlockAddMText(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1000, 2,
+                MLB.Hdl = Lcad.BlockAddBlockRef(HdlModelMain, HdlMLBDef, Barge.EastingRef, Barge.NorthingRef, 1, 0)
+                MLB.HdlFTRange = Lcad.BlockAddMText(HdlModelMain, " ", Barge.EastingRef, Barge.NorthingRef, 1000, 2,
                                       0, FixedFont.Size, 1)
-                LCad.PropPutStr(MLB.Hdl, 3013, "MLB")
-                LCad.PropPutStr(MLB.HdlFTRange, 3013, "Coordinates")
+                Lcad.PropPutStr(MLB.Hdl, 3013, "MLB")
+                Lcad.PropPutStr(MLB.HdlFTRange, 3013, "Coordinates")
 
 
             Next
@@ -162,26 +139,26 @@ Partial Public Class FrmMain
 
         For Each Tug In Barge.Tugs
 
-            Tug.Shape.HdlRef = LCad.BlockAddBlockRef(HdlModelMain, Tug.Shape.HdlBlockDef, Tug.EastingRef, Tug.NorthingRef, 1, Tug.HeadingCad)
-            LCad.PropPutStr(Tug.Shape.HdlRef, 3013, "Boats")
+            Tug.Shape.HdlRef = Lcad.BlockAddBlockRef(HdlModelMain, Tug.Shape.HdlBlockDef, Tug.EastingRef, Tug.NorthingRef, 1, Tug.HeadingCad)
+            Lcad.PropPutStr(Tug.Shape.HdlRef, 3013, "Boats")
 
             ' A tug that is not connected likewise gets a zero-length line at its reference
             ' point.
             If Tug.Connected Then
-                Tug.HdlLine = LCad.BlockAddLine(HdlModelMain, Tug.ConnectedObject.Easting, Tug.ConnectedObject.Northing, Tug.EastingRef, Tug.NorthingRef)
+                Tug.HdlLine = Lcad.BlockAddLine(HdlModelMain, Tug.ConnectedObject.Easting, Tug.ConnectedObject.Northing, Tug.EastingRef, Tug.NorthingRef)
             Else
-                Tug.HdlLine = LCad.BlockAddLine(HdlModelMain, Tug.EastingRef, Tug.NorthingRef, Tug.EastingRef, Tug.NorthingRef)
+                Tug.HdlLine = Lcad.BlockAddLine(HdlModelMain, Tug.EastingRef, Tug.NorthingRef, Tug.EastingRef, Tug.NorthingRef)
             End If
 
-            LCad.PropPutStr(Tug.HdlLine, 3013, "TugLines")
+            Lcad.PropPutStr(Tug.HdlLine, 3013, "TugLines")
 
         Next
 
         ' The views are regenerated and redrawn once, after all items have been added.
         UpdateGraphicWithConstantOptions()
 
-        LCad.DrwRegenViews(HdlDrawMain, 0)
-        LCad.WndRedraw(HdlWndMain)
+        Lcad.DrwRegenViews(HdlDrawMain, 0)
+        Lcad.WndRedraw(HdlWndMain)
 
     End Sub
 

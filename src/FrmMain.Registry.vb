@@ -4,12 +4,6 @@ Imports NavObjects
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Attributes"
-
-
-#End Region
-
-
     Private Sub Read_Barge_Anchors_Tugs_In_Registry()
         Dim sTemp As String
         Dim i, iNbTugs As Byte
