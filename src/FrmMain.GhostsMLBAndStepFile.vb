@@ -9,11 +9,6 @@ Imports PatternDesigner.Declarations
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    'new coordinates according to classic geodesic formulas
-
-
-
-
     '                                                        RefreshGhost
     'Screen refresh function of the ghost layer
     'Redraw the barge, tugs, lines and MLB of every other step as entities in the ghost layer
