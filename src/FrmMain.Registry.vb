@@ -40,7 +40,7 @@ Partial Public Class FrmMain
 
         sTemp = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\PatternDesigner\Boats\Towing tugs", "Number", Nothing)
         NbTowingTugs = IIf(sTemp Is Nothing, 0, sTemp)
-        Dim oTug As New DefTug
+        Dim oTug As DefTug
         iNbTugs = NbTowingTugs
         Barge.Tugs.Clear()
         For i = 1 To iNbTugs

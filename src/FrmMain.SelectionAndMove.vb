@@ -214,9 +214,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub TxtCRPEasting_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtCRPEasting.Validated
-        Dim BargeEasting As Double
-        BargeEasting = Format(Val(TxtCRPEasting.Text), "0.00")
-        Barge.EastingRef = BargeEasting
+        Barge.EastingRef = Format(Val(TxtCRPEasting.Text), "0.00")
         Barge.IsDirty = True
 
         SaveInRegistry()
