@@ -148,7 +148,7 @@ Partial Public Class FrmMain
 1:
         ' Anchor rows are flagged dirty only when the anchors move with the barge; the tug handler
         ' asks the same of the tugs.
-        If Barge.MoveChilds = DefBarge.cstMoveOther.Move_anchor_too Or Barge.MoveChilds = DefBarge.cstMoveOther.Move_Tugs_and_Anchors_too Then
+        If (Barge.MoveChilds And DefBarge.cstMoveOther.Move_anchor_too) <> 0 Then
             Barge.Anchors(e.RowIndex).IsDirty = True
             Barge.IsDirty = True
         End If
@@ -297,7 +297,7 @@ Partial Public Class FrmMain
         End Select
 1:
         ' Tug rows are flagged dirty only when the tugs move with the barge.
-        If Barge.MoveChilds = DefBarge.cstMoveOther.Move_Tugs_too Or Barge.MoveChilds = DefBarge.cstMoveOther.Move_Tugs_and_Anchors_too Then
+        If (Barge.MoveChilds And DefBarge.cstMoveOther.Move_Tugs_too) <> 0 Then
             Barge.Tugs(e.RowIndex).IsDirty = True
             Barge.IsDirty = True
         End If
